@@ -267,7 +267,8 @@ Public Class FormPorjectList
                 strPath = System.IO.Path.GetDirectoryName(strPath) & "\" & System.IO.Path.GetFileNameWithoutExtension(strPath) & ".jpg"
                 If System.IO.File.Exists(strPath) Then
                     ' The first floor in list order whose .jpg exists is shown.
-                    PictureBox1.ImageLocation = strPath
+                    ' Mono starts loading ImageLocation at once and throws when it is set again mid-load (.NET loads on paint), and its image loader needs "/" paths.
+                    PictureBox1.Load(System.IO.Path.GetFullPath(strPath))
                     Exit Sub
                 Else
                     Continue For
