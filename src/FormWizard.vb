@@ -349,6 +349,8 @@ Public Class FormWizard
                                Handles DgvFloor.Enter, DgvCrude.Enter
         Dim dgv As DataGridView = CType(sender, DataGridView)
         Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        ' Mono raises Enter again when the grid's own editing control takes focus; .NET Framework does not.
+        If dgv.EditingControl IsNot Nothing Then Return
 
         ' Without Shift the grid was entered forwards and starts at its first cell; with Shift+Tab
         ' it starts at its last cell. A read-only start cell is moved on by CurrentCellChanged.
@@ -429,6 +431,8 @@ Public Class FormWizard
         Select Case (e.ColumnIndex)
             Case ColumnIndexType.名称
             Case ColumnIndexType.同下
+                ' Mono's checkbox cell never raises CurrentCellDirtyStateChanged, so the click is committed here as .NET Framework does there.
+                dgv.CommitEdit(DataGridViewDataErrorContexts.Commit)
             Case ColumnIndexType.パス
             Case ColumnIndexType.参照
                 ' The button is read-only while same-as-below is checked, so clicks on it are
@@ -597,6 +601,8 @@ Public Class FormWizard
 
         Dim dgv As DataGridView = CType(sender, DataGridView)
         Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
+        ' Mono raises Enter again when the grid's own editing control takes focus; .NET Framework does not.
+        If dgv.EditingControl IsNot Nothing Then Return
 
         If (Control.ModifierKeys And Keys.Shift) <> Keys.Shift Then
             dgv.CurrentCell = dgv.Item(0, 0)
@@ -1038,7 +1044,8 @@ Public Class FormWizard
             ' Column 1 is 同下. A bottom row has no floor below it, so its box is cleared and
             ' locked.
             dgv(1, idx).ReadOnly = True
-            dgv(1, idx).Value = False
+            ' Mono raises CellValueChanged even when the value stays the same; .NET Framework does not.
+            If CBool(dgv(1, idx).Value) Then dgv(1, idx).Value = False
         Else
             dgv(1, idx).ReadOnly = False
         End If

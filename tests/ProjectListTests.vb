@@ -2,18 +2,6 @@ Imports System.IO
 
 Public Class ProjectListTests
 
-    Private Shared Function Saved(ParamArray names As String()) As ProjectCollection
-        Dim list As New ProjectCollection
-        For Each n In names
-            Dim p As New Project(n, n & "建設")
-            p.AddFloor("1F")
-            p.AddFloor("基礎")
-            list.Add(p)
-        Next
-        ProjectIO.SaveProject(list)
-        Return list
-    End Function
-
     Private Shared Function Grid(f As FormPorjectList) As DataGridView
         Return All(Of DataGridView)(f)(0)
     End Function
@@ -21,7 +9,7 @@ Public Class ProjectListTests
     <Fact>
     Public Sub Job1_ListsTheSavedProjectsAndShowsNoImage()
         Reset()
-        Dim list = Saved("Tower A", "Tower B")
+        Dim list = SaveList("Tower A", "Tower B")
         Using f As New FormPorjectList
             f.Show()
             Dim g = Grid(f)
@@ -69,7 +57,7 @@ Public Class ProjectListTests
     <Fact>
     Public Sub Job14_CloseSavesTheList()
         Reset()
-        Saved("Tower A")
+        SaveList("Tower A")
         Dim f As New FormPorjectList
         f.Show()
         File.Delete(Path.Combine(DataDir, "_ProjectList.xml"))

@@ -16,6 +16,7 @@ Public Module Ui
     Private WithEvents Clock As Timer
     Private Failure As Exception
     Private Waited As Integer
+    Private ReadOnly Watchdog As New Threading.Timer(Sub(o) Environment.FailFast("a test hung in the program's message loop"))
 
     ''' <summary>
     ''' Empties the data folder and the queue. The program keeps its data in
@@ -25,10 +26,13 @@ Public Module Ui
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Root)
         If Directory.Exists(Root) Then Directory.Delete(Root, True)
         Directory.CreateDirectory(DataDir)
+        Watchdog.Change(60000, Threading.Timeout.Infinite)
         Steps.Clear()
         Handled.Clear()
         Failure = Nothing
-        If Clock Is Nothing Then Clock = New Timer With {.Interval = 50}
+        ' A Windows Forms timer ticks on the thread that made it, and xunit may change threads.
+        If Clock IsNot Nothing Then Clock.Dispose()
+        Clock = New Timer With {.Interval = 50}
         Clock.Start()
     End Sub
 
@@ -76,6 +80,47 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Lets the work the program posted to its message loop run, as it does between a user's clicks.
+    ''' </summary>
+    Public Sub Pump()
+        For i = 1 To 20
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a button, then lets the program finish what the click posted, as a user waits.
+    ''' </summary>
+    Public Sub Click(b As Button)
+        b.PerformClick()
+        Pump()
+    End Sub
+
+    ''' <summary>
+    ''' Types into a grid cell as a user does: the cell becomes current, is edited and left.
+    ''' </summary>
+    Public Sub Type(dgv As DataGridView, col As Integer, row As Integer, text As String)
+        dgv.CurrentCell = dgv(col, row)
+        Pump()
+        dgv.EditingControl.Text = text
+        dgv.EndEdit()
+        Pump()
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the content of a grid cell (a checkbox or a button): the cell becomes current and
+    ''' the grid handles the click as it does a mouse click there.
+    ''' </summary>
+    Public Sub ClickCell(dgv As DataGridView, col As Integer, row As Integer)
+        dgv.CurrentCell = dgv(col, row)
+        Pump()
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(dgv, {New DataGridViewCellEventArgs(col, row)})
+        Pump()
+    End Sub
+
+    ''' <summary>
     ''' Clicks the button of a MessageDialog or FormDelete that gives this result.
     ''' </summary>
     Public Sub Press(f As Form, result As DialogResult)
@@ -95,6 +140,48 @@ Public Module Ui
             found.AddRange(All(Of T)(c))
         Next
         Return found
+    End Function
+
+    ''' <summary>
+    ''' The control of type T with this designer name under the given control.
+    ''' </summary>
+    Public Function Named(Of T As Control)(parent As Control, name As String) As T
+        Return All(Of T)(parent).Find(Function(c) c.Name = name)
+    End Function
+
+    ''' <summary>
+    ''' Types a full path into Mono's file dialog and presses its Open (or Save) button.
+    ''' </summary>
+    Public Sub PickFile(d As Form, file As String)
+        All(Of ComboBox)(d).Find(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        DirectCast(d.AcceptButton, Button).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' The values of one column of a grid, top to bottom.
+    ''' </summary>
+    Public Function Column(dgv As DataGridView, index As Integer) As List(Of Object)
+        Dim values As New List(Of Object)
+        For Each r As DataGridViewRow In dgv.Rows
+            values.Add(r.Cells(index).Value)
+        Next
+        Return values
+    End Function
+
+    ''' <summary>
+    ''' Saves a project list as the program keeps it: each project with 1F and 基礎.
+    ''' </summary>
+    Public Function SaveList(ParamArray names As String()) As ProjectCollection
+        Dim list As New ProjectCollection
+        For Each n In names
+            Dim p As New Project(n, n & "建設")
+            p.AddFloor("1F")
+            p.AddFloor("基礎")
+            p.AddCrude("雑工事")
+            list.Add(p)
+        Next
+        ProjectIO.SaveProject(list)
+        Return list
     End Function
 
 End Module
