@@ -216,7 +216,8 @@ Public Class FormExport
         Dim p As New Point(e.Bounds.X, e.Bounds.Y + 1)
 
         ' テキスト描画
-        TextRenderer.DrawText(e.Graphics, e.Node.Text, e.Node.NodeFont, p, e.Node.ForeColor)
+        ' Mono's TextRenderer throws on a node's null NodeFont, where .NET Framework draws with the tree's font.
+        TextRenderer.DrawText(e.Graphics, e.Node.Text, If(e.Node.NodeFont, tree.Font), p, e.Node.ForeColor)
 
     End Sub
 

@@ -129,9 +129,10 @@ Public Class FormImport
         End Select
 
         'ノード名を描画する
+        ' Mono's TextRenderer throws on a node's null NodeFont, where .NET Framework draws with the tree's font.
         TextRenderer.DrawText(e.Graphics, _
                  e.Node.Text, _
-                 e.Node.NodeFont, _
+                 If(e.Node.NodeFont, myTreeView.Font), _
                  New Point(e.Bounds.X, e.Bounds.Y + 1), _
                  e.Node.ForeColor)
     End Sub
@@ -201,7 +202,8 @@ Public Class FormImport
         'ひらいだしくんのノードをセットする
         Dim pathSource As String
         Try
-            pathSource = Path.GetDirectoryName(pathValue) & "\" & _
+            ' The files sit beside the import XML, as ImportChildNode copies them from there.
+            pathSource = Path.GetDirectoryName(TextImportPath.Text) & "\" & Path.GetDirectoryName(pathValue) & "\" & _
                          Path.GetFileNameWithoutExtension(pathValue)
             ' Each data file gets its own node. A missing file turns only that node pink; the
             ' project node stays checkable.

@@ -6,6 +6,10 @@ Public Class ProjectListTests
         Return All(Of DataGridView)(f)(0)
     End Function
 
+    Private Shared Sub SelectRow(f As FormPorjectList, row As Integer)
+        Grid(f).CurrentCell = Grid(f)(1, row)
+    End Sub
+
     <Fact>
     Public Sub Job1_ListsTheSavedProjectsAndShowsNoImage()
         Reset()
@@ -64,6 +68,70 @@ Public Class ProjectListTests
         f.BtnClose.PerformClick()
         Assert.True(f.IsDisposed)
         Assert.Equal("Tower A", ProjectIO.LoadProject()(0).ProjectName)
+    End Sub
+
+    <Fact>
+    Public Sub Job3_ChangeOpensTheWizardFilledAndOkReplacesTheProject()
+        Reset()
+        SaveList("Tower A", "Tower B")
+        Using f As New FormPorjectList
+            f.Show()
+            SelectRow(f, 1)
+            Answer(Of FormWizard)(
+                Sub(w)
+                    Assert.Equal("Tower B", Named(Of ExTextBox)(w, "TextData11").Text)
+                    Assert.Equal("Tower B建設", Named(Of ExTextBox)(w, "TextData12").Text)
+                    Named(Of ExTextBox)(w, "TextData12").Text = "New 建設"
+                    Click(w.BtnNext)
+                    Click(w.BtnNext)
+                    Click(w.BtnNext)
+                    Click(w.BtnOK)
+                End Sub)
+            f.BtnMod.PerformClick()
+            Assert.Equal("New 建設", Grid(f)(2, 1).Value)
+            SelectRow(f, 0)
+            Answer(Of FormWizard)(
+                Sub(w)
+                    Named(Of ExTextBox)(w, "TextData11").Text = "Renamed"
+                    Click(w.BtnCancel)
+                End Sub)
+            f.BtnMod.PerformClick()
+            Done()
+        End Using
+        Dim saved = ProjectIO.LoadProject()
+        Assert.Equal({"Tower A", "Tower B"}, saved.Select(Function(p) p.ProjectName))
+        Assert.Equal({"Tower A建設", "New 建設"}, saved.Select(Function(p) p.MotoukeName))
+    End Sub
+
+    <Fact>
+    Public Sub Job4_DeleteAsksThenRemovesTheProjectAndItsFiles()
+        Reset()
+        Dim list = SaveList("Tower A", "Tower B")
+        Dim folder = Path.Combine(DataDir, "Tower B")
+        Directory.CreateDirectory(folder)
+        DataFiles(Path.Combine(folder, "1F"))
+        list(1).FloorList(0).PathValue = Path.Combine(folder, "1F.PXA")
+        ProjectIO.SaveProject(list)
+        Using f As New FormPorjectList
+            f.Show()
+            SelectRow(f, 1)
+            Answer(Of FormDelete)(
+                Sub(d)
+                    Assert.Equal("Tower B", d.LabelMessage1.Text)
+                    Press(d, DialogResult.No)
+                End Sub)
+            f.BtnDelete.PerformClick()
+            Assert.Equal(2, ProjectIO.LoadProject().Count)
+            Answer(Of FormDelete)(Sub(d) Press(d, DialogResult.Yes))
+            Dim said As New List(Of String)
+            Reply(DialogResult.OK, said)
+            f.BtnDelete.PerformClick()
+            Done()
+            Assert.Equal({"Tower B", "指定されたプロジェクトを削除しました。"}, said)
+            Assert.Equal(1, Grid(f).Rows.Count)
+        End Using
+        Assert.Equal({"Tower A"}, ProjectIO.LoadProject().Select(Function(p) p.ProjectName))
+        Assert.False(Directory.Exists(folder))
     End Sub
 
 End Class

@@ -32,6 +32,9 @@ Public Module Ui
         Failure = Nothing
         ' A Windows Forms timer ticks on the thread that made it, and xunit may change threads.
         If Clock IsNot Nothing Then Clock.Dispose()
+        ' What the program throws inside the message loop (painting, posted work) fails the test.
+        RemoveHandler Application.ThreadException, AddressOf Thrown
+        AddHandler Application.ThreadException, AddressOf Thrown
         Clock = New Timer With {.Interval = 50}
         Clock.Start()
     End Sub
@@ -49,6 +52,10 @@ Public Module Ui
     Public Sub Done()
         If Failure IsNot Nothing Then Throw New Exception("in a dialog", Failure)
         Assert.Empty(Steps)
+    End Sub
+
+    Private Sub Thrown(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        Failure = If(Failure, e.Exception)
     End Sub
 
     Private Sub Clock_Tick(sender As Object, e As EventArgs) Handles Clock.Tick
@@ -121,6 +128,17 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Queues the answer to the next MessageDialog, noting the lines it showed where asked.
+    ''' </summary>
+    Public Sub Reply(result As DialogResult, Optional said As List(Of String) = Nothing)
+        Answer(Of MessageDialog)(
+            Sub(m)
+                If said IsNot Nothing Then said.AddRange({m.LabelMessage1.Text, m.LabelMessage2.Text, m.LabelMessage3.Text}.Where(Function(t) t <> ""))
+                Press(m, result)
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Clicks the button of a MessageDialog or FormDelete that gives this result.
     ''' </summary>
     Public Sub Press(f As Form, result As DialogResult)
@@ -182,6 +200,20 @@ Public Module Ui
         Next
         ProjectIO.SaveProject(list)
         Return list
+    End Function
+
+    ''' <summary>
+    ''' Writes the files the drawing program leaves for one floor: .PXA, .PXAB, .PXAS and a .jpg.
+    ''' </summary>
+    Public Function DataFiles(base As String) As String
+        Directory.CreateDirectory(Path.GetDirectoryName(base))
+        For Each ext In {".PXA", ".PXAB", ".PXAS"}
+            File.WriteAllText(base & ext, "")
+        Next
+        Using b As New Bitmap(4, 4)
+            b.Save(base & ".jpg", Imaging.ImageFormat.Jpeg)
+        End Using
+        Return base & ".PXA"
     End Function
 
 End Module
