@@ -116,6 +116,8 @@ Public Class FormDetail
         dialog.Document = Me.PrintDocumentProject
         ' Cancelling the print dialog ends here, before any preview controls are built.
         If dialog.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+        ' Mono's PrintDialog wraps this controller in one with a status dialog, which its preview then prints through; .NET Framework leaves it.
+        Me.PrintDocumentProject.PrintController = New Drawing.Printing.StandardPrintController
 
         ' 準備ができたところで印刷
         ' 印刷プレビューを表示する場合は、PrintPreviewDialogを使用する
@@ -153,7 +155,9 @@ Public Class FormDetail
 
         ' Controls(1) is taken to be the preview dialog's toolbar. This depends on the dialog's
         ' own control order.
-        Dim toolStrip As ToolStrip = CType(Me.PreviewDialog.Controls(1), ToolStrip)
+        Dim toolStrip As ToolStrip = TryCast(Me.PreviewDialog.Controls(1), ToolStrip)
+        ' Mono's dialog holds a ToolBar at Controls(0) and no ToolStrip: it keeps its own toolbar, whose print button prints all pages.
+        If toolStrip Is Nothing Then AddHandler CType(Me.PreviewDialog.Controls(0), ToolBar).ButtonClick, AddressOf MonoToolBar_ButtonClick : GoTo ShowPreview
         toolStrip.TabStop = True
         toolStrip.RenderMode = ToolStripRenderMode.Professional
         toolStrip.Height = 64
@@ -201,6 +205,7 @@ Public Class FormDetail
         Me.TextPageF.TextPadding = New Padding(3, 3, 3, 3)
         Me.TextPageT.TextPadding = New Padding(3, 3, 3, 3)
 
+ShowPreview:
         ' フォームに関連付け
         Me.PreviewDialog.Document = Me.PrintDocumentProject
         ' ShowDialog blocks until the preview closes. The dialog is then disposed and the field
@@ -430,7 +435,8 @@ Public Class FormDetail
 
             ' The scroll position is saved because LoadProject clears and rebuilds the rows. It is
             ' restored afterwards along with the clicked cell.
-            Dim zz As Integer = Me.DgvFloor.FirstDisplayedCell.RowIndex
+            ' Mono's FirstDisplayedCell is only what was set to it (Nothing here); .NET Framework gives the first row shown.
+            Dim zz As Integer = Me.DgvFloor.FirstDisplayedScrollingRowIndex
 
             LoadProject()
             Me.DgvFloor.FirstDisplayedScrollingRowIndex = zz
@@ -488,7 +494,8 @@ Public Class FormDetail
                                                  DoubleQuotation & pathValue & DoubleQuotation)
                 Case Else
             End Select
-            Dim zz As Integer = Me.DgvCrude.FirstDisplayedCell.RowIndex
+            ' Mono's FirstDisplayedCell is only what was set to it (Nothing here); .NET Framework gives the first row shown.
+            Dim zz As Integer = Me.DgvCrude.FirstDisplayedScrollingRowIndex
             Process.Start(pi2).WaitForExit()
 
             LoadProject()
@@ -604,6 +611,15 @@ Public Class FormDetail
                                              Nothing, _
                                              printButonGrp, _
                                              New Object() {System.EventArgs.Empty})
+    End Sub
+    ''' <summary>
+    ''' Mono's preview print button (the first) only writes a line to the console; here it prints all
+    ''' pages to the printer, as .NET Framework's does.
+    ''' </summary>
+    Private Sub MonoToolBar_ButtonClick(sender As Object, e As ToolBarButtonClickEventArgs)
+        If e.Button IsNot CType(sender, ToolBar).Buttons(0) Then Return
+        Me.PrintDocumentProject.PrintController = New Drawing.Printing.StandardPrintController
+        Me.PrintDocumentProject.Print()
     End Sub
     Public Sub ToolButton1Page_Click(sender As Object, e As EventArgs) Handles ToolButton1Page.Click
 
@@ -806,7 +822,8 @@ Public Class FormDetail
     Private Sub PrintDocumentProject_EndPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocumentProject.EndPrint
 
         MyProjectPrint.EndPrint()
-        If MyProjectPrint.PrintPreview Then
+        ' The toolbar buttons are only built where the dialog holds a ToolStrip (not on Mono).
+        If MyProjectPrint.PrintPreview AndAlso Me.ToolButton1Page IsNot Nothing Then
             ' Runs after the preview pass, so MyPageCounter holds the page total. The view resets
             ' to one page, and checking "all" fills the range boxes with 1 to that total.
             Me.ToolButton1Page.PerformClick()

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Runtime.InteropServices
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -215,5 +216,50 @@ Public Module Ui
         End Using
         Return base & ".PXA"
     End Function
+
+    ''' <summary>
+    ''' The stand-in of the drawing program, built by the solution into stubs/bin.
+    ''' </summary>
+    Public ReadOnly Pw11 As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "bin", "Pw11.exe"))
+
+    ''' <summary>
+    ''' Saves settings that point the program at the stand-ins and at a data folder of the test.
+    ''' </summary>
+    Public Function UseStandIns() As String
+        Dim pfeData = Path.Combine(Root, "PfeData")
+        ProjectIO.SaveSetting(New ProjectSetting With {.PfeExePath = Pw11, .PfeDataDir = pfeData, .LandScape = False})
+        Return pfeData
+    End Function
+
+    <DllImport("libc")> Private Function dup(fd As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Function dup2(fd As Integer, fd2 As Integer) As Integer
+    End Function
+
+    ''' <summary>
+    ''' What the programs started during the action wrote to standard output (they share ours).
+    ''' </summary>
+    Public Function Printed(action As Action) As String
+        Dim file = Path.Combine(Root, "stdout.txt")
+        Using fs As New FileStream(file, FileMode.Create)
+            Dim saved = dup(1)
+            dup2(fs.SafeFileHandle.DangerousGetHandle().ToInt32(), 1)
+            Try
+                action()
+            Finally
+                dup2(saved, 1)
+            End Try
+        End Using
+        Return IO.File.ReadAllText(file)
+    End Function
+
+    ''' <summary>
+    ''' Double-clicks a grid cell as the grid raises it for a mouse double-click.
+    ''' </summary>
+    Public Sub DoubleClickCell(dgv As DataGridView, col As Integer, row As Integer)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(dgv, {New DataGridViewCellEventArgs(col, row)})
+        Pump()
+    End Sub
 
 End Module
