@@ -20,24 +20,11 @@ Public Class DetailTests
         Return p
     End Function
 
-    ''' <summary>
-    ''' Opens the first project from the main window and runs the user's steps in FormDetail.
-    ''' </summary>
-    Private Shared Sub Open(steps As Action(Of FormDetail))
-        Using f As New FormPorjectList
-            f.Show()
-            Answer(Of FormDetail)(steps)
-            f.BtnOpen.PerformClick()
-            f.BtnClose.PerformClick()
-        End Using
-        Done()
-    End Sub
-
     <Fact>
     Public Sub Job6_OpenShowsFloorsFilesAndErrorsAndKeepsTheMemo()
         Reset()
         SaveTower()
-        Open(
+        FromMain(Of FormDetail)(Function(m) m.BtnOpen,
             Sub(d)
                 Dim floor = Named(Of DataGridView)(d, "DgvFloor")
                 Assert.Equal({"2F", "1F", "基礎"}, Column(floor, 0))
@@ -79,7 +66,7 @@ Public Class DetailTests
         Dim source = SaveWithFoundation()
         Dim said As New List(Of String)
         Dim out As String = Nothing
-        Open(
+        FromMain(Of FormDetail)(Function(m) m.BtnOpen,
             Sub(d)
                 Dim floor = Named(Of DataGridView)(d, "DgvFloor")
                 out = Printed(
@@ -110,7 +97,7 @@ Public Class DetailTests
         SaveWithFoundation()
         Dim said As New List(Of String)
         Dim out As String = Nothing
-        Open(
+        FromMain(Of FormDetail)(Function(m) m.BtnOpen,
             Sub(d)
                 Dim floor = Named(Of DataGridView)(d, "DgvFloor")
                 out = Printed(
@@ -138,7 +125,7 @@ Public Class DetailTests
         ProjectIO.SaveSetting(New ProjectSetting With {.PfeExePath = Path.Combine(Root, "none.exe")})
         SaveWithFoundation()
         Dim said As New List(Of String)
-        Open(
+        FromMain(Of FormDetail)(Function(m) m.BtnOpen,
             Sub(d)
                 Reply(DialogResult.OK, said)
                 DoubleClickCell(Named(Of DataGridView)(d, "DgvFloor"), 1, 0)
@@ -154,7 +141,7 @@ Public Class DetailTests
         Dim pfeData = UseStandIns()
         SaveWithFoundation()
         Dim out As String = Nothing
-        Open(
+        FromMain(Of FormDetail)(Function(m) m.BtnOpen,
             Sub(d)
                 out = Printed(
                     Sub()
@@ -175,17 +162,11 @@ Public Class DetailTests
         Dim pfeData = UseStandIns()
         SaveList("Tower B", "Tower A")
         Dim out As String = Nothing
-        Using f As New FormPorjectList
-            f.Show()
-            Answer(Of FormDetail)(
-                Sub(d)
-                    out = Printed(Sub() Click(d.Btn3D))
-                    Click(d.BtnClose)
-                End Sub)
-            All(Of DataGridView)(f)(0).CurrentCell = All(Of DataGridView)(f)(0)(1, 1)
-            f.BtnOpen.PerformClick()
-        End Using
-        Done()
+        FromMain(Of FormDetail)(Function(m) m.BtnOpen,
+            Sub(d)
+                out = Printed(Sub() Click(d.Btn3D))
+                Click(d.BtnClose)
+            End Sub, 1)
         Assert.Contains("PWVIEW stand-in: Tower A: 1F 基礎" & vbLf, out)
         Assert.DoesNotContain("Tower B", out)
         Assert.False(File.Exists(Path.Combine(pfeData, "tmp3DPrj.xml")))

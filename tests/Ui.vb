@@ -262,4 +262,20 @@ Public Module Ui
         Pump()
     End Sub
 
+    ''' <summary>
+    ''' Starts the main window, selects a row, clicks one of its buttons and runs the user's steps
+    ''' in the window that opens; the main window is then closed, which saves the list.
+    ''' </summary>
+    Public Sub FromMain(Of T As Form)(button As Func(Of FormPorjectList, Button), steps As Action(Of T), Optional row As Integer = 0)
+        Using f As New FormPorjectList
+            f.Show()
+            Dim grid = All(Of DataGridView)(f)(0)
+            If row < grid.RowCount Then grid.CurrentCell = grid(1, row)
+            Answer(Of T)(steps)
+            button(f).PerformClick()
+            f.BtnClose.PerformClick()
+        End Using
+        Done()
+    End Sub
+
 End Module

@@ -15,23 +15,11 @@ Public Class WizardTests
         Return Column(dgv, 0).IndexOf(floor)
     End Function
 
-    ''' <summary>
-    ''' Opens the wizard from the main window's create button and runs the user's steps in it.
-    ''' </summary>
-    Private Shared Sub Create(steps As Action(Of FormWizard))
-        Using f As New FormPorjectList
-            f.Show()
-            Answer(Of FormWizard)(steps)
-            f.BtnNew.PerformClick()
-            Done()
-        End Using
-    End Sub
-
     <Fact>
     Public Sub Job2_CreateRefusesBadNamesAndAddsTheProject()
         Reset()
         SaveList("Tower A")
-        Create(
+        FromMain(Of FormWizard)(Function(m) m.BtnNew,
             Sub(w)
                 Dim message = Named(Of Label)(w, "LabelMessage")
                 Dim tabs = Named(Of TabControl)(w, "TabProject")
@@ -77,7 +65,7 @@ Public Class WizardTests
     <Fact>
     Public Sub Wizard_SameAsBelowCopiesUpwardsAndCountChangesKeepRows()
         Reset()
-        Create(
+        FromMain(Of FormWizard)(Function(m) m.BtnNew,
             Sub(w)
                 Text(w, "TextData11").Text = "Tower C"
                 Click(w.BtnNext)
@@ -118,7 +106,7 @@ Public Class WizardTests
         Reset()
         Dim pxa = Path.Combine(DataDir, "B1F.PXA")
         File.WriteAllText(pxa, "")
-        Create(
+        FromMain(Of FormWizard)(Function(m) m.BtnNew,
             Sub(w)
                 Text(w, "TextData11").Text = "Tower D"
                 Click(w.BtnNext)
