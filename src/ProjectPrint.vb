@@ -523,7 +523,7 @@ Public Class ProjectPrint
         ' and is 15 columns wide, so its centre is 5.5, the middle of column 5.
         colIndex -= Prn.ColCountGrid \ 2
         rect = New System.Drawing.RectangleF(Me.GridSizeW * colIndex + Me.MarginL, Me.GridSizeH * rowIndex + Me.MarginT, _
-                                             Me.GridSizeW * (Prn.ColCountGrid \ 2 * 2 + 1), _
+                                             Me.GridSizeW * ((Prn.ColCountGrid \ 2) * 2 + 1), _
                                              Me.GridSizeH)
     End Select
     g.DrawString(value, Me.FieldFont, System.Drawing.Brushes.Black, rect, sf)

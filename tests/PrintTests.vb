@@ -40,6 +40,10 @@ Public Class PrintTests
     ''' returns the number of pages.
     ''' </summary>
     Private Shared Function Pages(p As ProjectPrint, mode As ProjectPrint.PrintModeType, element As Boolean) As Integer
+        Return Preview(p, mode, element).Length
+    End Function
+
+    Private Shared Function Preview(p As ProjectPrint, mode As ProjectPrint.PrintModeType, element As Boolean) As PreviewPageInfo()
         Dim doc As New PrintDocument
         AddHandler doc.BeginPrint, Sub()
                                        p.PrintMode = mode
@@ -48,11 +52,12 @@ Public Class PrintTests
                                    End Sub
         AddHandler doc.PrintPage, Sub(s, e) p.PrintPage(s, e)
         AddHandler doc.EndPrint, Sub() p.EndPrint()
-        Dim preview As New PreviewPrintController
-        doc.PrintController = preview
+        ' The preview dialog prints through a status dialog controller, as here.
+        Dim pages As New PreviewPrintController
+        doc.PrintController = New PrintControllerWithStatusDialog(pages)
         p.PrintPreview = True
         doc.Print()
-        Return preview.GetPreviewPageInfo().Length
+        Return pages.GetPreviewPageInfo()
     End Function
 
     <Fact>
@@ -235,6 +240,18 @@ Public Class PrintTests
         ' 13 floors of 柱, 梁 and a subtotal, and the total: 40 rows.
         Assert.Equal(2, Pages(New ProjectPrint(p), ProjectPrint.PrintModeType.KutaiWaku, True))
         Assert.Equal(1, Pages(New ProjectPrint(p), ProjectPrint.PrintModeType.KutaiWaku, False))
+    End Sub
+
+    <Fact>
+    Public Sub Report_CentresTheHeadingsOnTheirColumns()
+        Reset()
+        Dim page = DirectCast(Preview(New ProjectPrint(SaveTower()(0)), ProjectPrint.PrintModeType.KutaiWaku, True)(0).Image, Bitmap)
+        ' Default margins 100, 13 columns, 35 rows: the heading row spans y 211-238 (text at 213-235, between its rules) and the total
+        ' column (12) is centred at x 703.
+        Dim inked = Function(x0 As Integer, x1 As Integer) Enumerable.Range(x0, x1 - x0).Any(
+            Function(x) Enumerable.Range(213, 23).Any(Function(y) page.GetPixel(x, y).GetBrightness() < 0.5))
+        Assert.True(inked(683, 723))
+        Assert.False(inked(466, 506))
     End Sub
 
 End Class
