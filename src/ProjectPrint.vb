@@ -418,7 +418,7 @@ Public Class ProjectPrint
     ' printer.
     g.PageUnit = GraphicsUnit.Display
     ' Mono's printer graphics place aligned text wrongly in Display units: on paper, points scaled by 0.72 are the same.
-    If Not preview Then g.PageUnit = GraphicsUnit.Point : g.PageScale = 0.72F
+    If Not preview Then g.PageUnit = GraphicsUnit.Point : g.ScaleTransform(0.72F, 0.72F)
     Me.MarginL = settings.Margins.Left
     Me.MarginT = settings.Margins.Top
     Me.MarginR = settings.Margins.Right
