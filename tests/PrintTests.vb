@@ -186,6 +186,11 @@ Public Class PrintTests
             Threading.Thread.Sleep(200)
         Next
         Assert.Equal(before + 1, Directory.GetFiles(pdfDir).Length)
+        ' The printed page holds the report: the grand total and the page number at the right.
+        Dim pdf = Directory.GetFiles(pdfDir).OrderBy(Function(x) File.GetLastWriteTime(x)).Last()
+        Dim text = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Assert.Matches("合計 +46\.500 +9\.750 +56\.250", text)
+        Assert.Contains("Page. 1", text)
     End Sub
 
     <Fact>
