@@ -45,12 +45,8 @@ Public Class DetailTests
     ''' drawing program); returns that file.
     ''' </summary>
     Private Shared Function SaveWithFoundation() As String
-        Dim list = SaveList("Tower A")
+        Dim list = TowerA()
         Dim p = list(0)
-        p.FloorList.Clear()
-        For Each n In {"2F", "1F", "基礎"}
-            p.AddFloor(n)
-        Next
         p.FloorList(1).HeightValue = 3000
         p.FloorList(2).PathValue = Path.Combine(DataDir, "src", "基礎.PXA")
         Directory.CreateDirectory(Path.Combine(DataDir, "src"))

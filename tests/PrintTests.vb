@@ -16,13 +16,10 @@ Public Class PrintTests
     ''' "Tower A" with 2F, 1F and 基礎, each with a .PXAB and a .PXAS without the ㎥ column.
     ''' </summary>
     Private Shared Function SaveTower() As ProjectCollection
-        Dim list = SaveList("Tower A")
+        Dim list = TowerA()
         Dim p = list(0)
-        p.FloorList.Clear()
-        For Each n In {"2F", "1F", "基礎"}
-            p.AddFloor(n)
-            Dim b = Path.Combine(DataDir, "Tower A", n)
-            p.FloorList(p.FloorList.Count - 1).PathValue = b & ".PXA"
+        For Each f In p.FloorList
+            f.PathValue = Path.Combine(DataDir, "Tower A", f.DataName & ".PXA")
         Next
         WithM3(p, False)
         ' A name that no file holds any more.

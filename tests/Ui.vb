@@ -204,6 +204,18 @@ Public Module Ui
     End Function
 
     ''' <summary>
+    ''' "Tower A" with the floors 2F, 1F and 基礎, as the wizard builds them; not saved yet.
+    ''' </summary>
+    Public Function TowerA() As ProjectCollection
+        Dim list = SaveList("Tower A")
+        list(0).FloorList.Clear()
+        For Each n In {"2F", "1F", "基礎"}
+            list(0).AddFloor(n)
+        Next
+        Return list
+    End Function
+
+    ''' <summary>
     ''' Writes the files the drawing program leaves for one floor: .PXA, .PXAB, .PXAS and a .jpg.
     ''' </summary>
     Public Function DataFiles(base As String) As String
