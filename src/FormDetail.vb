@@ -438,6 +438,8 @@ ShowPreview:
             ' Mono's FirstDisplayedCell is only what was set to it (Nothing here); .NET Framework gives the first row shown.
             Dim zz As Integer = Me.DgvFloor.FirstDisplayedScrollingRowIndex
 
+            ' メモ反映
+            MyProject.Memo = Me.TextMemo.Text
             LoadProject()
             Me.DgvFloor.FirstDisplayedScrollingRowIndex = zz
             Me.DgvFloor.CurrentCell = Me.DgvFloor(e.ColumnIndex, e.RowIndex)
@@ -498,6 +500,8 @@ ShowPreview:
             Dim zz As Integer = Me.DgvCrude.FirstDisplayedScrollingRowIndex
             Process.Start(pi2).WaitForExit()
 
+            ' メモ反映
+            MyProject.Memo = Me.TextMemo.Text
             LoadProject()
             Me.DgvCrude.FirstDisplayedScrollingRowIndex = zz
             Me.DgvCrude.CurrentCell = Me.DgvCrude(e.ColumnIndex, e.RowIndex)

@@ -132,24 +132,29 @@ Public Class DetailTests
     End Sub
 
     <Fact>
-    Public Sub Job8_MiscWorkStartsTheDrawingProgramWithHeightZero()
+    Public Sub Job8_MiscWorkStartsTheDrawingProgramWithHeightZeroAndKeepsTheTypedMemo()
         Reset()
         Dim pfeData = UseStandIns()
         SaveWithFoundation()
         Dim out As String = Nothing
         FromMain(Of FormDetail)(Function(m) m.BtnOpen,
             Sub(d)
+                Dim memo = Named(Of ExTextBox)(d, "TextMemo")
+                memo.Text = "型枠は再利用"
                 out = Printed(
                     Sub()
                         Reply(DialogResult.OK)
                         DoubleClickCell(Named(Of DataGridView)(d, "DgvCrude"), 1, 0)
                     End Sub)
                 Assert.Equal("雑工事.PXA", Named(Of DataGridView)(d, "DgvCrude")(1, 0).Value)
+                Assert.Equal("型枠は再利用", memo.Text)
                 Click(d.BtnClose)
             End Sub)
         Dim made = pfeData & "\Tower A\雑工事.PXA"
         Assert.Contains("opened " & made & " (/m /l:0 /h:0 /n:Tower A雑工事)", out)
-        Assert.Equal(made, ProjectIO.LoadProject()(0).CrudeList(0).PathValue)
+        Dim saved = ProjectIO.LoadProject()(0)
+        Assert.Equal(made, saved.CrudeList(0).PathValue)
+        Assert.Equal("型枠は再利用", saved.Memo)
     End Sub
 
     <Fact>
