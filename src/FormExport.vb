@@ -388,8 +388,9 @@ Public Class FormExport
         ' ノードの処理
         Try
 
-            ' パス固定の場合はキャンセル 名称が違う場合はコピーする
-            If pathCheck = False AndAlso srcFileFullPath.Equals(dstFileFullPath) = False Then
+            ' Files already at the target inside the export folder are not copied onto themselves. A
+            ' same-as-below entry (pathCheck) is copied too, as its path may be a file of its own.
+            If Path.GetFullPath(srcFileFullPath).Equals(Path.GetFullPath(Path.GetDirectoryName(TextExportPath.Text) & "\" & dstFileFullPath)) = False Then
 
                 ' 使用するファイルをコピー
                 If My.Computer.FileSystem.FileExists(srcFileFullPath & ".PXA") Then

@@ -155,9 +155,8 @@ Public Class FormImport
             'プロジェクトの重複チェック
             Dim existsProject As Boolean = False
             For Each myObject As Project In MyDstProjectCollection
-                ' The comparison is case-sensitive, so names differing only in case count as
-                ' different projects.
-                If (myProject.ProjectName.Equals(myObject.ProjectName)) Then
+                ' Case is ignored: names differing only in case share one project folder.
+                If (myProject.ProjectName.Equals(myObject.ProjectName, StringComparison.OrdinalIgnoreCase)) Then
                     existsProject = True
                     Exit For
                 End If
@@ -294,9 +293,10 @@ Public Class FormImport
         pathTarget = folderName & "\" & _
                      Path.GetFileNameWithoutExtension(pathValue)
         Try
-            ' Copying is skipped when pathCheck is set or source and target are the same path.
-            ' Existing targets are overwritten, and a missing extension is simply not copied.
-            If (Not pathCheck AndAlso Not pathSource.Equals(pathTarget)) Then
+            ' Copying is skipped when source and target are the same path. A same-as-below entry
+            ' (pathCheck) is copied too, as its path may be a file of its own. Existing targets are
+            ' overwritten, and a missing extension is simply not copied.
+            If (Not pathSource.Equals(pathTarget)) Then
                 If (My.Computer.FileSystem.FileExists(pathSource & ".PXA")) Then My.Computer.FileSystem.CopyFile(pathSource & ".PXA", pathTarget & ".PXA", True)
                 If (My.Computer.FileSystem.FileExists(pathSource & ".PXAB")) Then My.Computer.FileSystem.CopyFile(pathSource & ".PXAB", pathTarget & ".PXAB", True)
                 If (My.Computer.FileSystem.FileExists(pathSource & ".PXAS")) Then My.Computer.FileSystem.CopyFile(pathSource & ".PXAS", pathTarget & ".PXAS", True)
