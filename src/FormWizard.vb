@@ -475,8 +475,8 @@ Public Class FormWizard
 
                 ' DgvHeight rows mirror DgvFloor rows, so the same-as-below value is copied to the
                 ' same row there. The height grid's checkbox column is read-only and gets its
-                ' value from here.
-                Me.DgvHeight(e.ColumnIndex, e.RowIndex).Value = dgv(e.ColumnIndex, e.RowIndex).Value
+                ' value from here. DgvCrude rows have no height row.
+                If (dgv Is Me.DgvFloor) Then Me.DgvHeight(e.ColumnIndex, e.RowIndex).Value = dgv(e.ColumnIndex, e.RowIndex).Value
 
             Case ColumnIndexType.パス
                 ' Editing a path copies it into the row above when that row is checked. The copy
@@ -1105,7 +1105,7 @@ Public Class FormWizard
                 ' Basement floors go just before 基礎, so adding them in ascending order leaves B1F
                 ' above B2F.
                 expression = "^(基礎)$"
-            Case "基礎"
+            Case "基礎", "雑工事"
                 Return dgv.Rows.Add(newdat)
             Case Else
                 Return -1
@@ -1155,10 +1155,10 @@ Public Class FormWizard
 
         For Each item As Project In Me.MyProjectCollection
             ' The duplicate check is skipped while the name equals the one the project had when
-            ' the wizard opened, so an edited project can keep its own name. The comparison is
-            ' exact and case-sensitive.
-            If (Not Me.TextData11.Text.Equals(Me.MyProjectName)) Then
-                If (Me.TextData11.Text.Equals(item.ProjectName)) Then
+            ' the wizard opened, so an edited project can keep its own name. Case is ignored:
+            ' names differing only in case share one project folder.
+            If (Not Me.TextData11.Text.Equals(Me.MyProjectName, StringComparison.OrdinalIgnoreCase)) Then
+                If (Me.TextData11.Text.Equals(item.ProjectName, StringComparison.OrdinalIgnoreCase)) Then
                     ' The empty-name message takes priority over the duplicate message.
                     If (Not isret) Then
                         Me.LabelMessage.Text = "指定されたプロジェクト名は、既に登録されています。"

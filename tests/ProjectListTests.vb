@@ -73,7 +73,12 @@ Public Class ProjectListTests
     <Fact>
     Public Sub Job3_ChangeOpensTheWizardFilledAndOkReplacesTheProject()
         Reset()
-        SaveList("Tower A", "Tower B")
+        Dim list = SaveList("Tower A", "Tower B")
+        ' Tower A: 2F same as 1F below it, and saved without the misc row.
+        list(0).FloorList.Insert(0, New Floor("2F") With {.PathCheck = True})
+        list(0).FloorUp = 2
+        list(0).CrudeList.Clear()
+        ProjectIO.SaveProject(list)
         Using f As New FormPorjectList
             f.Show()
             SelectRow(f, 1)
@@ -92,6 +97,8 @@ Public Class ProjectListTests
             SelectRow(f, 0)
             Answer(Of FormWizard)(
                 Sub(w)
+                    Assert.Equal({True, False, False}, Column(Named(Of DataGridView)(w, "DgvHeight"), 1).Select(Function(v) CBool(v)))
+                    Assert.Equal({"雑工事"}, Column(Named(Of DataGridView)(w, "DgvCrude"), 0))
                     Named(Of ExTextBox)(w, "TextData11").Text = "Renamed"
                     Click(w.BtnCancel)
                 End Sub)

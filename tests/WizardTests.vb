@@ -32,6 +32,9 @@ Public Class WizardTests
                 Text(w, "TextData11").Text = "Tower A"
                 Assert.Equal("指定されたプロジェクト名は、既に登録されています。", message.Text)
                 Assert.False(w.BtnNext.Enabled)
+                ' Only the case differs: the two would share one project folder.
+                Text(w, "TextData11").Text = "TOWER A"
+                Assert.False(w.BtnNext.Enabled)
                 Text(w, "TextData11").Text = "Tower B"
                 Text(w, "TextData12").Text = "元請B"
                 Assert.True(w.BtnNext.Enabled)
