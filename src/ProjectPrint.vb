@@ -709,13 +709,14 @@ Public Class ProjectPrint
           If Not String.IsNullOrEmpty(value) Then
             shuIndex = Me.PrintProject.ShuNameList.IndexOf(value)
             If shuIndex < 0 Then
-              ' Formwork type names beyond 10 are dropped. Their columns are not printed, and the
-              ' loaders skip them because IndexOf returns -1.
-              If Me.PrintProject.ShuNameList.Count < Prn.Waku.ColCountDetail Then
+              ' Formwork type names beyond 10 used ones are dropped. Their columns are not printed,
+              ' and the loaders skip them because IndexOf returns -1. Names no file holds are
+              ' pruned below, so they take no place.
+              If Me.PrintProject.ShuNameUsed.FindAll(Function(used) used).Count < Prn.Waku.ColCountDetail Then
                 Me.PrintProject.ShuNameList.Add(value)
                 Me.PrintProject.ShuNameUsed.Add(True)
               End If
-            Else
+            ElseIf Me.PrintProject.ShuNameUsed.FindAll(Function(used) used).Count < Prn.Waku.ColCountDetail Then
               Me.PrintProject.ShuNameUsed(shuIndex) = True
             End If
           End If
@@ -739,13 +740,13 @@ Public Class ProjectPrint
         If Not String.IsNullOrEmpty(value) Then
           kouIndex = Me.PrintProject.KouNameList.IndexOf(value)
           If kouIndex < 0 Then
-            ' The cap of 11 matches the length of MyOutputKokuList, so kouIndex always falls
-            ' inside that array.
-            If Me.PrintProject.KouNameList.Count < Prn.Koku.ColCountDetail Then
+            ' The cap of 11 used names matches the length of MyOutputKokuList, so after pruning
+            ' kouIndex always falls inside that array.
+            If Me.PrintProject.KouNameUsed.FindAll(Function(used) used).Count < Prn.Koku.ColCountDetail Then
               Me.PrintProject.KouNameList.Add(value)
               Me.PrintProject.KouNameUsed.Add(True)
             End If
-          Else
+          ElseIf Me.PrintProject.KouNameUsed.FindAll(Function(used) used).Count < Prn.Koku.ColCountDetail Then
             Me.PrintProject.KouNameUsed(kouIndex) = True
           End If
         End If
@@ -952,6 +953,10 @@ Public Class ProjectPrint
     End Select
     If order1 <> order2 Then
       Return order1 - order2
+    End If
+    ' Floors of the same order, such as two unknown names at 900, are kept apart by name.
+    If data1.FloorName <> data2.FloorName Then
+      Return String.CompareOrdinal(data1.FloorName, data2.FloorName)
     End If
     ' Within a floor, the subtotal row with no element name comes after that floor's element rows.
     If String.IsNullOrEmpty(data1.ElementName) AndAlso Not String.IsNullOrEmpty(data2.ElementName) Then

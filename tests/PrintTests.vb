@@ -22,8 +22,9 @@ Public Class PrintTests
             f.PathValue = Path.Combine(DataDir, "Tower A", f.DataName & ".PXA")
         Next
         WithM3(p, False)
-        ' A name that no file holds any more.
-        p.ShuNameList.Add("旧型枠")
+        ' Names that no file holds any more, as many as the report has columns.
+        p.ShuNameList.AddRange(Enumerable.Range(1, 10).Select(Function(i) "旧型枠" & i))
+        p.KouNameList.AddRange(Enumerable.Range(1, 11).Select(Function(i) "旧工区" & i))
         ProjectIO.SaveProject(list)
         Return list
     End Function
@@ -203,8 +204,20 @@ Public Class PrintTests
         Assert.Equal({15.5F, 3.25F}, rows(2).M2Value.Take(2))
         Assert.Equal(18.75F, rows(2).M2Total)
         Assert.Equal(56.25F, rows.Last().M2Total)
-        ' 旧型枠 is in no file, so it is dropped.
+        ' The old names are in no file, so they are dropped and take no column.
         Assert.Equal({"普通", "打放し"}, p.ShuNameList)
+    End Sub
+
+    <Fact>
+    Public Sub Report_KeepsEachFloorTogetherWhenFloorsSortAlike()
+        Reset()
+        Dim p = SaveTower()(0)
+        ' Names the floor order does not know all sort at the same place.
+        p.FloorList(0).DataName = "塔屋"
+        p.FloorList(1).DataName = "屋上"
+        Dim pp As New ProjectPrint(p)
+        Pages(pp, ProjectPrint.PrintModeType.KutaiWaku, True)
+        Assert.Equal({"基礎", "基礎", "基礎", "塔屋", "塔屋", "塔屋", "屋上", "屋上", "屋上", ""}, Report(pp).Select(Function(r) r.FloorName))
     End Sub
 
     <Fact>
