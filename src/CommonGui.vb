@@ -15,9 +15,9 @@ Public Class CommonGui
     Public Shared Sub SetWindowLocation(form As Form)
         Dim width As Integer = Screen.GetWorkingArea(form).Width
         Dim height As Integer = Screen.GetWorkingArea(form).Height
-        ' Centres inside the work area size; e.g. a 1920x1040 area and an 800x600 form give (560,
-        ' 220).
-        form.Location = New Point(CInt((width - form.Width) / 2), CInt((height - form.Height) / 2))
+        ' Centres inside the work area, from its top-left corner; e.g. a 1920x1040 area at (0, 0)
+        ' and an 800x600 form give (560, 220).
+        form.Location = New Point(Screen.GetWorkingArea(form).Left + CInt((width - form.Width) / 2), Screen.GetWorkingArea(form).Top + CInt((height - form.Height) / 2))
     End Sub
 
     Public Shared Sub InitGridView(dgv As DataGridView)

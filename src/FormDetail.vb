@@ -1074,7 +1074,7 @@ ShowPreview:
     End Function
 
 
-    <Runtime.InteropServices.DllImport("winspool.drv", SetLastError:=True)> _
+    <Runtime.InteropServices.DllImport("winspool.drv", SetLastError:=True, CharSet:=CharSet.Auto)> _
     Private Shared Function GetPrinter(hPrinter As IntPtr, dwLevel As Integer, pPrinter As IntPtr, cbBuf As Integer, ByRef pcbNeeded As Integer) As Boolean
         '[in]           HANDLE  hPrinter,   
         'プリンタオブジェクトのハンドル（OpenPrinterから取得可能）  
