@@ -135,13 +135,14 @@ Public Class ExTextBox
     ''' </summary>
     Protected Overridable Sub DrawRectangle()
         If BorderStyle = BorderStyle.FixedSingle Then
-            Dim g = CreateGraphics()
-            Dim r As Rectangle = ClientRectangle
+            Using g = CreateGraphics()
+                Dim r As Rectangle = ClientRectangle
 
-            Using p As New Pen(BorderColor)
-                ' Width and height minus 1 keep the right and bottom edges inside the client area;
-                ' a 100-pixel client draws its right edge at x=99.
-                g.DrawRectangle(p, r.X, r.Y, r.Width - 1, r.Height - 1)
+                Using p As New Pen(BorderColor)
+                    ' Width and height minus 1 keep the right and bottom edges inside the client area;
+                    ' a 100-pixel client draws its right edge at x=99.
+                    g.DrawRectangle(p, r.X, r.Y, r.Width - 1, r.Height - 1)
+                End Using
             End Using
         End If
     End Sub

@@ -75,10 +75,10 @@ Public Class FormDelete
     ''' <remarks>ダイアログ表示処理</remarks>
     Public Shared Shadows Function Show() As System.Windows.Forms.DialogResult
 
-        Dim prgDlg As New FormDelete
-
-        ' LabelMessage1 keeps its designer placeholder text and no icon image is set on this path.
-        Return prgDlg.ShowDialog()
+        Using prgDlg As New FormDelete
+            ' LabelMessage1 keeps its designer placeholder text and no icon image is set on this path.
+            Return prgDlg.ShowDialog()
+        End Using
 
     End Function
 
@@ -105,8 +105,10 @@ Public Class FormDelete
         prgDlg.ActiveControl = prgDlg.BtnNo
 
         ' Yes or No comes from the buttons' DialogResult, and closing from the title bar returns
-        ' Cancel.
-        Return prgDlg.ShowDialog()
+        ' Cancel. The closed dialog and its icon are released here.
+        Dim result As DialogResult = prgDlg.ShowDialog()
+        prgDlg.Dispose() : MessageImage.Dispose()
+        Return result
 
     End Function
 

@@ -197,8 +197,8 @@ Public Class FormSetting
 
         Dim oldPath As String
         oldPath = String.Empty
-        If String.IsNullOrEmpty(defaultPath) = False Then
-            ' The file dialog opens in the folder of the currently set exe.
+        If String.IsNullOrEmpty(defaultPath) = False AndAlso defaultPath.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
+            ' The file dialog opens in the folder of the currently set exe, when its path is valid.
             oldPath = Path.GetDirectoryName(defaultPath)
         End If
 

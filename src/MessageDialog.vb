@@ -44,8 +44,9 @@ Public Class MessageDialog
     End Sub
 
     Public Shared Function Show() As DialogResult
-        Dim instance As New MessageDialog
-        Return instance.ShowDialog
+        Using instance As New MessageDialog
+            Return instance.ShowDialog
+        End Using
     End Function
 
     ''' <summary>
@@ -171,6 +172,8 @@ Public Class MessageDialog
 
         ' The result is the DialogResult the designer set on the pressed button.
         Dim ret As DialogResult = instance.ShowDialog
+        ' The closed dialog and its icon are released here.
+        instance.Dispose() : img.Dispose()
         Return ret
     End Function
 End Class

@@ -60,9 +60,9 @@ Public Class ProjectIO
                 Dim serializer As New XmlSerializer(GetType(ProjectSetting))
                 ' Save writes UTF-8 without a byte order mark. Keep the load and save
                 ' encodings the same.
-                Dim sr As New StreamReader(GetPathNameSetting, New UTF8Encoding(False))
-                prjSetting = serializer.Deserialize(sr)
-                sr.Close()
+                Using sr As New StreamReader(GetPathNameSetting, New UTF8Encoding(False))
+                    prjSetting = serializer.Deserialize(sr)
+                End Using
             End If
         Catch ex As Exception
             Throw
@@ -101,9 +101,9 @@ Public Class ProjectIO
         Try
             If My.Computer.FileSystem.FileExists(path) Then
                 Dim serializer As New XmlSerializer(GetType(ProjectCollection))
-                Dim sr As New StreamReader(path, New UTF8Encoding(False))
-                myProjectList = serializer.Deserialize(sr)
-                sr.Close()
+                Using sr As New StreamReader(path, New UTF8Encoding(False))
+                    myProjectList = serializer.Deserialize(sr)
+                End Using
             End If
         Catch ex As Exception
             Throw
