@@ -13,11 +13,12 @@ Public Class CommonGui
     End Sub
 
     Public Shared Sub SetWindowLocation(form As Form)
-        Dim width As Integer = Screen.GetWorkingArea(form).Width
-        Dim height As Integer = Screen.GetWorkingArea(form).Height
+        Dim area As Rectangle = Screen.GetWorkingArea(form)
+        Dim width As Integer = area.Width
+        Dim height As Integer = area.Height
         ' Centres inside the work area, from its top-left corner; e.g. a 1920x1040 area at (0, 0)
         ' and an 800x600 form give (560, 220).
-        form.Location = New Point(Screen.GetWorkingArea(form).Left + CInt((width - form.Width) / 2), Screen.GetWorkingArea(form).Top + CInt((height - form.Height) / 2))
+        form.Location = New Point(area.Left + CInt((width - form.Width) / 2), area.Top + CInt((height - form.Height) / 2))
     End Sub
 
     Public Shared Sub InitGridView(dgv As DataGridView)
