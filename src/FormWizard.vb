@@ -238,8 +238,6 @@ Public Class FormWizard
 
     Private Sub TabProject_Deselecting(sender As Object, e As TabControlCancelEventArgs) _
                                        Handles TabProject.Deselecting
-        Dim tb As TabControl = CType(sender, TabControl)
-
         ' Before Shown, the tab switches made by Load must not be blocked by validation, for
         ' example when a new project still has an empty name.
         If (Not Me.IsShown) Then
@@ -260,8 +258,6 @@ Public Class FormWizard
 
     Private Sub TabProject_Deselected(sender As Object, e As TabControlEventArgs) _
                                       Handles TabProject.Deselected
-        Dim tb As TabControl = CType(sender, TabControl)
-
         Select Case (e.TabPageIndex)
             Case TabIndexType.Step1
                 Me.LabelData21.Text = Me.TextData11.Text
@@ -348,7 +344,6 @@ Public Class FormWizard
     Private Sub DgvFloor_Enter(sender As Object, e As EventArgs) _
                                Handles DgvFloor.Enter, DgvCrude.Enter
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         ' Mono raises Enter again when the grid's own editing control takes focus; .NET Framework does not.
         If dgv.EditingControl IsNot Nothing Then Return
 
@@ -369,7 +364,6 @@ Public Class FormWizard
     Private Sub DgvFloor_Leave(sender As Object, e As EventArgs) _
                                Handles DgvFloor.Leave, DgvCrude.Leave
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         dgv.ClearSelection()
 
@@ -378,7 +372,6 @@ Public Class FormWizard
     Private Sub DgvFloor_CellEnter(sender As Object, e As DataGridViewCellEventArgs) _
                                    Handles DgvFloor.CellEnter, DgvCrude.CellEnter
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         If (Not dgv.CurrentCell.ReadOnly) Then
             ' BeginEdit(True) selects the existing text, so typing replaces it.
@@ -389,15 +382,11 @@ Public Class FormWizard
     '------------------------------------------------------------------------------------------
     Private Sub DgvFloor_CellLeave(sender As Object, e As DataGridViewCellEventArgs) _
                                    Handles DgvFloor.CellLeave, DgvCrude.CellLeave
-        Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
-
     End Sub
 
     Private Sub DgvFloor_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) _
                                       Handles DgvFloor.CellPainting, DgvCrude.CellPainting
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim paintParts As DataGridViewPaintParts
         If (e.ColumnIndex >= 0) AndAlso (e.RowIndex >= 0) Then
             ' The focus rectangle is never drawn. Read-only checkbox and button cells also skip
@@ -426,7 +415,6 @@ Public Class FormWizard
     Private Sub DgvFloor_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) _
                                           Handles DgvFloor.CellContentClick, DgvCrude.CellContentClick
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         Select Case (e.ColumnIndex)
             Case ColumnIndexType.名称
@@ -450,7 +438,6 @@ Public Class FormWizard
     Private Sub DgvFloor_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) _
                                           Handles DgvFloor.CellValueChanged, DgvCrude.CellValueChanged
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim isChkbox As Boolean
 
         '一時的な更新中は処理をしない
@@ -493,8 +480,6 @@ Public Class FormWizard
     Private Sub DgvFloor_CellStateChanged(sender As Object, e As DataGridViewCellStateChangedEventArgs) _
                                           Handles DgvFloor.CellStateChanged, DgvCrude.CellStateChanged
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
-        Dim IsTrandOn As Boolean
 
         Select Case (e.StateChanged)
             Case DataGridViewElementStates.ReadOnly
@@ -529,7 +514,6 @@ Public Class FormWizard
     Private Sub DgvFloor_CurrentCellChanged(sender As Object, e As EventArgs) _
                                             Handles DgvFloor.CurrentCellChanged, DgvCrude.CurrentCellChanged
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         If (Not IsNothing(dgv.CurrentCell)) Then
             If (dgv.CurrentCell.ReadOnly) Then
                 ' CurrentCell cannot be changed inside CurrentCellChanged because that would be a
@@ -545,7 +529,6 @@ Public Class FormWizard
                                                               DgvCrude.CurrentCellDirtyStateChanged
         'チェックボックスのクリックをコミットするため
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         Select Case (dgv.CurrentCellAddress.X)
             Case ColumnIndexType.名称
@@ -563,8 +546,6 @@ Public Class FormWizard
 
     Private Sub DgvFloor_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) _
                                    Handles DgvFloor.DataError, DgvCrude.DataError
-        Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
     End Sub
 
     Private Sub DgvHeight_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) _
@@ -600,7 +581,6 @@ Public Class FormWizard
                                 Handles DgvHeight.Enter
 
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         ' Mono raises Enter again when the grid's own editing control takes focus; .NET Framework does not.
         If dgv.EditingControl IsNot Nothing Then Return
 
@@ -617,7 +597,6 @@ Public Class FormWizard
     Private Sub DgvHeight_Leave(sender As Object, e As EventArgs) _
                                 Handles DgvHeight.Leave
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         dgv.ClearSelection()
 
@@ -626,7 +605,6 @@ Public Class FormWizard
     Private Sub DgvHeight_CellEnter(sender As Object, e As DataGridViewCellEventArgs) _
                                     Handles DgvHeight.CellEnter
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         If (Not dgv.CurrentCell.ReadOnly) Then
             dgv.BeginEdit(True)
@@ -636,15 +614,11 @@ Public Class FormWizard
     '------------------------------------------------------------------------------------------
     Private Sub DgvHeight_CellLeave(sender As Object, e As DataGridViewCellEventArgs) _
                                     Handles DgvHeight.CellLeave
-        Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
-
     End Sub
 
     Private Sub DgvHeight_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) _
                                        Handles DgvHeight.CellPainting
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim paintParts As DataGridViewPaintParts
         If (e.ColumnIndex >= 0) AndAlso (e.RowIndex >= 0) Then
             paintParts = e.PaintParts And Not DataGridViewPaintParts.Focus
@@ -668,7 +642,6 @@ Public Class FormWizard
     Private Sub DgvHeight_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) _
                                            Handles DgvHeight.CellValueChanged
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         Dim isChkbox As Boolean
 
         '一時的な更新中は処理をしない
@@ -699,8 +672,6 @@ Public Class FormWizard
     Private Sub DgvHeight_CellStateChanged(sender As Object, e As DataGridViewCellStateChangedEventArgs) _
                                            Handles DgvHeight.CellStateChanged
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
-        Dim IsTrandOn As Boolean
 
         Select Case (e.StateChanged)
             Case DataGridViewElementStates.ReadOnly
@@ -735,7 +706,6 @@ Public Class FormWizard
     Private Sub DgvHeight_CurrentCellChanged(sender As Object, e As EventArgs) _
                                              Handles DgvHeight.CurrentCellChanged
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
         If (Not IsNothing(dgv.CurrentCell)) Then
             If (dgv.CurrentCell.ReadOnly) Then
                 Me.BeginInvoke(New MyDelegate(AddressOf Me.SetCurrentCell), dgv)
@@ -748,7 +718,6 @@ Public Class FormWizard
                                                        Handles DgvHeight.CurrentCellDirtyStateChanged
         'チェックボックスのクリックをコミットするため
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
 
         Select Case (dgv.CurrentCellAddress.X)
             Case ColumnIndexType.名称
@@ -760,8 +729,6 @@ Public Class FormWizard
     '------------------------------------------------------------------------------------------
     Private Sub DgvHeight_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) _
                                     Handles DgvHeight.DataError
-        Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim curMet As String = System.Reflection.MethodBase.GetCurrentMethod.Name
     End Sub
     '------------------------------------------------------------------------------------------
     'メソッド名  ：SetCurrentCell
