@@ -71,10 +71,10 @@ Public Class FormWizard
     '機能        ：コンストラクタ(修正モード)
     '返り値      ：None
     '引数        ：[in]      myprojectinfo  プロジェクト情報
-    '            ：[in]      modfy          更新モード
+    '            ：[in]      modify         更新モード
     '備考        ：
     '------------------------------------------------------------------------------------------
-    Sub New(ByVal myProject As Project, ByVal modfy As Boolean)
+    Sub New(ByVal myProject As Project, ByVal modify As Boolean)
 
         ' この呼び出しは、Windows フォーム デザイナで必要です。
         Me.MyProjectCollection = ProjectIO.LoadProject()
@@ -84,9 +84,9 @@ Public Class FormWizard
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
 
         InitializeComponent()
-        ' modfy = True shows the edit title; otherwise the new-project title is used, as in the
+        ' modify = True shows the edit title; otherwise the new-project title is used, as in the
         ' other constructor.
-        If (modfy) Then
+        If (modify) Then
             Me.Text = "プロジェクト情報"        '修正モード
         Else
             Me.Text = "プロジェクト情報＜新規作成＞"
@@ -746,11 +746,11 @@ Public Class FormWizard
         Dim rowIndex As Integer
         If (Control.ModifierKeys And Keys.Shift) <> Keys.Shift Then
             For rowIndex = dgv.CurrentCellAddress.Y To dgv.RowCount - 1
-                colIndex = IIf(rowIndex = dgv.CurrentCellAddress.Y, dgv.CurrentCellAddress.X, 0)
-                For demo = colIndex To dgv.ColumnCount - 1
-                    If (Not dgv(demo, rowIndex).ReadOnly) Then
+                colIndex = If(rowIndex = dgv.CurrentCellAddress.Y, dgv.CurrentCellAddress.X, 0)
+                For col = colIndex To dgv.ColumnCount - 1
+                    If (Not dgv(col, rowIndex).ReadOnly) Then
                         dgv.Select()
-                        dgv.CurrentCell = dgv(demo, rowIndex)
+                        dgv.CurrentCell = dgv(col, rowIndex)
                         Return
                     End If
                 Next
@@ -759,11 +759,11 @@ Public Class FormWizard
             Me.SelectNextControl(dgv, True, True, True, True)
         Else
             For rowIndex = dgv.CurrentCellAddress.Y To 0 Step -1
-                colIndex = IIf(rowIndex = dgv.CurrentCellAddress.Y, dgv.CurrentCellAddress.X, dgv.ColumnCount - 1)
-                For demo = colIndex To 0 Step -1
-                    If (Not dgv(demo, rowIndex).ReadOnly) Then
+                colIndex = If(rowIndex = dgv.CurrentCellAddress.Y, dgv.CurrentCellAddress.X, dgv.ColumnCount - 1)
+                For col = colIndex To 0 Step -1
+                    If (Not dgv(col, rowIndex).ReadOnly) Then
                         dgv.Select()
-                        dgv.CurrentCell = dgv(demo, rowIndex)
+                        dgv.CurrentCell = dgv(col, rowIndex)
                         Return
                     End If
                 Next
@@ -1006,33 +1006,32 @@ Public Class FormWizard
     End Sub
     Private Sub ModifyFloor(ByVal dgv As DataGridView, ByVal key As String, ByVal isBottom As Boolean)
 
-        Dim idx As Integer = Me.InsrtFloor(dgv, key)
+        Dim idx As Integer = Me.InsertFloor(dgv, key)
         If (isBottom) Then
-            ' Column 1 is 同下. A bottom row has no floor below it, so its box is cleared and
-            ' locked.
-            dgv(1, idx).ReadOnly = True
+            ' A bottom row has no floor below it, so its 同下 box is cleared and locked.
+            dgv(ColumnIndexType.同下, idx).ReadOnly = True
             ' Mono raises CellValueChanged even when the value stays the same; .NET Framework does not.
-            If CBool(dgv(1, idx).Value) Then dgv(1, idx).Value = False
+            If CBool(dgv(ColumnIndexType.同下, idx).Value) Then dgv(ColumnIndexType.同下, idx).Value = False
         Else
-            dgv(1, idx).ReadOnly = False
+            dgv(ColumnIndexType.同下, idx).ReadOnly = False
         End If
     End Sub
 
     Private Sub ModifyHeight(ByVal dgv As DataGridView, ByVal key As String, ByVal isBottom As Boolean)
 
-        Dim idx As Integer = Me.InsrtFloor(dgv, key)
+        Dim idx As Integer = Me.InsertFloor(dgv, key)
         If (isBottom) Then
             ' Tag marks bottom rows for DgvHeight_CellPainting. Every checkbox here is read-only
             ' because its value comes from DgvFloor.
-            dgv(1, idx).Tag = True
-            dgv(1, idx).ReadOnly = True
-            dgv(1, idx).Value = False
+            dgv(ColumnIndexType.同下, idx).Tag = True
+            dgv(ColumnIndexType.同下, idx).ReadOnly = True
+            dgv(ColumnIndexType.同下, idx).Value = False
         Else
-            dgv(1, idx).Tag = False
-            dgv(1, idx).ReadOnly = True
+            dgv(ColumnIndexType.同下, idx).Tag = False
+            dgv(ColumnIndexType.同下, idx).ReadOnly = True
         End If
     End Sub
-    Private Function InsrtFloor(ByVal dgv As DataGridView, ByVal key As String) As Integer
+    Private Function InsertFloor(ByVal dgv As DataGridView, ByVal key As String) As Integer
         Dim newdat As Object() = Nothing
 
         Select Case (dgv.Name)
@@ -1050,7 +1049,7 @@ Public Class FormWizard
         For row As Integer = 0 To dgv.Rows.Count - 1
             ' An existing row is reused, so rows keep their path, checkbox and height when the
             ' counts change. Only new floors get the defaults in newdat.
-            If ((dgv(0, row).Value = key)) Then
+            If ((dgv(ColumnIndexType.名称, row).Value = key)) Then
                 Return row
             End If
         Next
@@ -1079,7 +1078,7 @@ Public Class FormWizard
         End Select
         'それ以外は自動挿入先をみつけ、挿入する
         For row As Integer = 0 To dgv.Rows.Count - 1
-            If Regex.IsMatch(dgv(0, row).Value, expression) Then
+            If Regex.IsMatch(dgv(ColumnIndexType.名称, row).Value, expression) Then
                 dgv.Rows.Insert(row, newdat)
                 Return row
             End If
@@ -1091,7 +1090,7 @@ Public Class FormWizard
 
     Private Function RemoveFloor(ByVal dgv As DataGridView, ByVal key As String) As Integer
         For row As Integer = 0 To dgv.Rows.Count - 1
-            If ((dgv(0, row).Value = key)) Then
+            If ((dgv(ColumnIndexType.名称, row).Value = key)) Then
                 dgv.Rows.RemoveAt(row)
                 Return row
             End If
@@ -1102,7 +1101,7 @@ Public Class FormWizard
 
     Private Function RemoveHeight(ByVal dgv As DataGridView, ByVal key As String) As Integer
         For row As Integer = 0 To dgv.Rows.Count - 1
-            If ((dgv(0, row).Value = key)) Then
+            If ((dgv(ColumnIndexType.名称, row).Value = key)) Then
                 dgv.Rows.RemoveAt(row)
                 Return row
             End If
@@ -1111,7 +1110,7 @@ Public Class FormWizard
         Return -1
     End Function
 
-    Private Function IsErrorStep1() As Object
+    Private Function IsErrorStep1() As Boolean
         Dim isret As Boolean = False
 
         ' A name made only of spaces passes this check.
@@ -1148,20 +1147,16 @@ Public Class FormWizard
     End Function
 
     '------------------------------------------------------------------------------------------
-    Private Function IsErrorStep2() As Object
-        Dim IsRet As Boolean = False
-        Return IsRet
+    Private Function IsErrorStep2() As Boolean
+        Return False
     End Function
     '------------------------------------------------------------------------------------------
-    Private Function IsErrorStep3() As Object
-        Dim IsRet As Boolean = False
-
-        Return IsRet
+    Private Function IsErrorStep3() As Boolean
+        Return False
     End Function
     '------------------------------------------------------------------------------------------
-    Private Function IsErrorStep4() As Object
-        Dim IsRet As Boolean = False
-        Return IsRet
+    Private Function IsErrorStep4() As Boolean
+        Return False
     End Function
     '------------------------------------------------------------------------------------------
     Private Function SelectPxaFile(ByVal defaultPath As String) As String
