@@ -17,7 +17,7 @@ Public Class FormDelete
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub MessageDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormDelete_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         '表示位置設定処理
         Call CommonGui.SetWindowLocation(Me)
@@ -33,7 +33,7 @@ Public Class FormDelete
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub MessageDialog_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub FormDelete_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         'フラグをONにする
         IsShown = True

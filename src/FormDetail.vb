@@ -705,7 +705,7 @@ ShowPreview:
         Me.SetButtonEnabled()
 
     End Sub
-    Public Sub ToolButtonRrev_Click(sender As Object, e As EventArgs) Handles ToolButtonPrev.Click
+    Public Sub ToolButtonPrev_Click(sender As Object, e As EventArgs) Handles ToolButtonPrev.Click
         Me.PanelPage.Focus()
 
         Dim nextButon As ToolStripItem = CType(sender, ToolStripItem)

@@ -28,7 +28,7 @@ Public Class FormNameList
     '△---------------------------- コンストラクタ ------------------------------------△
 
     '▽---------------------------- ロード ----------------------------------------------▽
-    Private Sub PrjList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormNameList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'ウィンドウの初期位置設定
         Call CommonGui.SetWindowLocation(Me)

@@ -286,7 +286,7 @@ Public Class FormPorjectList
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub DataGridView1_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvProjectList.CellDoubleClick
+    Private Sub DgvProjectList_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvProjectList.CellDoubleClick
         ' RowIndex is -1 for a double-click on the column header, and that is ignored.
         If e.RowIndex >= 0 Then
             BtnOpen.PerformClick()

@@ -4,7 +4,7 @@ Public Class FormSetting
 
     Private MyProjectSetting As ProjectSetting
 
-    Private Sub PrjList_Load(ByVal sender As System.Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FormSetting_Load(ByVal sender As System.Object, ByVal e As EventArgs) Handles MyBase.Load
         'ウィンドウの位置を設定
         CommonGui.SetWindowLocation(Me)
 
