@@ -24,6 +24,10 @@ Public Class FormDetail
     Private Const PreviewZoomMax As Single = 2
     Private Const PreviewZoomMin As Single = 0.5
     Private Const PreviewZoomVal As Single = 0.2
+    ''' <summary>
+    ''' Index of the page-number NumericUpDown among the preview dialog's own toolbar items.
+    ''' </summary>
+    Private Const PreviewPageNumberIndex As Integer = 10
     Private DisplayPageCount As Integer = 1
 
     Private WithEvents PreviewDialog As PrintPreviewDialog
@@ -168,17 +172,17 @@ Public Class FormDetail
             item.Visible = False
             item.Enabled = False
         Next
-        Me.ToolButtonPrint = CType(GetToolStripButton("印刷", "PrjMng.Print.ico"), ToolStripButton)
+        Me.ToolButtonPrint = GetToolStripButton("印刷", "PrjMng.Print.ico")
         toolStrip.Items.Add(Me.ToolButtonPrint)
 
         ' Custom items are only appended after the built-in ones, so adding them never shifts the
         ' fixed indices of the built-in items.
         toolStrip.Items.Add(New ToolStripControlHost(Me.PanelPage))
         toolStrip.Items.Add(New ToolStripSeparator)
-        Me.ToolButton1Page = CType(GetToolStripButton("１ページ", "PrjMng.Page1.ico"), ToolStripButton)
-        Me.ToolButton2Page = CType(GetToolStripButton("２ページ", "PrjMng.Page2.ico"), ToolStripButton)
-        Me.ToolButtonZoomO = CType(GetToolStripButton("縮小", "PrjMng.ZoomOut.ico"), ToolStripButton)
-        Me.ToolButtonZoomI = CType(GetToolStripButton("拡大", "PrjMng.ZoomIn.ico"), ToolStripButton)
+        Me.ToolButton1Page = GetToolStripButton("１ページ", "PrjMng.Page1.ico")
+        Me.ToolButton2Page = GetToolStripButton("２ページ", "PrjMng.Page2.ico")
+        Me.ToolButtonZoomO = GetToolStripButton("縮小", "PrjMng.ZoomOut.ico")
+        Me.ToolButtonZoomI = GetToolStripButton("拡大", "PrjMng.ZoomIn.ico")
         ' Zoom and paging buttons start disabled. SetButtonEnabled sets them once the first page
         ' is shown.
         Me.ToolButtonZoomO.Enabled = False : Me.ToolButtonZoomI.Enabled = False
@@ -188,18 +192,18 @@ Public Class FormDetail
         toolStrip.Items.Add(Me.ToolButtonZoomI)
 
         toolStrip.Items.Add(New ToolStripSeparator)
-        Me.ToolButtonPrev = CType(GetToolStripButton("前ページ", "PrjMng.PagePrev.ico"), ToolStripButton)
-        Me.ToolButtonNext = CType(GetToolStripButton("次ページ", "PrjMng.PageNext.ico"), ToolStripButton)
+        Me.ToolButtonPrev = GetToolStripButton("前ページ", "PrjMng.PagePrev.ico")
+        Me.ToolButtonNext = GetToolStripButton("次ページ", "PrjMng.PageNext.ico")
         Me.ToolButtonPrev.Enabled = False : Me.ToolButtonNext.Enabled = False
         toolStrip.Items.Add(Me.ToolButtonPrev)
         toolStrip.Items.Add(Me.ToolButtonNext)
 
         toolStrip.Items.Add(New ToolStripSeparator)
-        Me.ToolButtonClose = CType(GetToolStripButton("閉じる", "PrjMng.Close.ico"), ToolStripButton)
+        Me.ToolButtonClose = GetToolStripButton("閉じる", "PrjMng.Close.ico")
         toolStrip.Items.Add(Me.ToolButtonClose)
 
         toolStrip.Items.Add(New ToolStripSeparator)
-        Me.ToolLabelPage = CType(GetToolStripLabel(""), ToolStripLabel)
+        Me.ToolLabelPage = GetToolStripLabel("")
         toolStrip.Items.Add(Me.ToolLabelPage)
 
         Me.TextPageF.TextPadding = New Padding(3, 3, 3, 3)
@@ -436,12 +440,12 @@ ShowPreview:
             ' The scroll position is saved because LoadProject clears and rebuilds the rows. It is
             ' restored afterwards along with the clicked cell.
             ' Mono's FirstDisplayedCell is only what was set to it (Nothing here); .NET Framework gives the first row shown.
-            Dim zz As Integer = Me.DgvFloor.FirstDisplayedScrollingRowIndex
+            Dim firstRow As Integer = Me.DgvFloor.FirstDisplayedScrollingRowIndex
 
             ' メモ反映
             MyProject.Memo = Me.TextMemo.Text
             LoadProject()
-            Me.DgvFloor.FirstDisplayedScrollingRowIndex = zz
+            Me.DgvFloor.FirstDisplayedScrollingRowIndex = firstRow
             Me.DgvFloor.CurrentCell = Me.DgvFloor(e.ColumnIndex, e.RowIndex)
 
         Catch ex As Exception
@@ -497,13 +501,13 @@ ShowPreview:
                 Case Else
             End Select
             ' Mono's FirstDisplayedCell is only what was set to it (Nothing here); .NET Framework gives the first row shown.
-            Dim zz As Integer = Me.DgvCrude.FirstDisplayedScrollingRowIndex
+            Dim firstRow As Integer = Me.DgvCrude.FirstDisplayedScrollingRowIndex
             Process.Start(pi2).WaitForExit()
 
             ' メモ反映
             MyProject.Memo = Me.TextMemo.Text
             LoadProject()
-            Me.DgvCrude.FirstDisplayedScrollingRowIndex = zz
+            Me.DgvCrude.FirstDisplayedScrollingRowIndex = firstRow
             Me.DgvCrude.CurrentCell = Me.DgvCrude(e.ColumnIndex, e.RowIndex)
 
 
@@ -603,17 +607,17 @@ ShowPreview:
         MyProjectPrint.PrintPageT = Integer.Parse(Me.TextPageT.Text)
 
         ' Clickイベントを発生
-        Dim printButon As ToolStripItem = CType(sender, ToolStripItem)
+        Dim printButton As ToolStripItem = CType(sender, ToolStripItem)
         ' Index 0 is the preview dialog's own first toolbar button, which stays in the strip
         ' though hidden. Raising its protected OnClick by reflection makes the dialog run its
         ' built-in action after PrintPreview is switched off and the page range is stored.
-        Dim printButonGrp As ToolStripButton = CType(printButon.GetCurrentParent().Items(0), ToolStripButton)
-        printButonGrp.GetType().InvokeMember("OnClick", _
+        Dim printButtonGrp As ToolStripButton = CType(printButton.GetCurrentParent().Items(0), ToolStripButton)
+        printButtonGrp.GetType().InvokeMember("OnClick", _
                                              Reflection.BindingFlags.InvokeMethod Or _
                                              Reflection.BindingFlags.NonPublic Or _
                                              Reflection.BindingFlags.Instance, _
                                              Nothing, _
-                                             printButonGrp, _
+                                             printButtonGrp, _
                                              New Object() {System.EventArgs.Empty})
     End Sub
     ''' <summary>
@@ -634,21 +638,18 @@ ShowPreview:
         Me.PreviewDialog.PrintPreviewControl.AutoZoom = True
 
         ' Clickイベントを発生
-        Dim page1Buton As ToolStripItem = CType(sender, ToolStripItem)
-        Dim page1ButonGrp As ToolStripButton = CType(page1Buton.GetCurrentParent().Items(3), ToolStripButton)
-        page1ButonGrp.GetType().InvokeMember("OnClick", _
+        Dim page1Button As ToolStripItem = CType(sender, ToolStripItem)
+        Dim page1ButtonGrp As ToolStripButton = CType(page1Button.GetCurrentParent().Items(3), ToolStripButton)
+        page1ButtonGrp.GetType().InvokeMember("OnClick", _
                                              Reflection.BindingFlags.InvokeMethod Or _
                                              Reflection.BindingFlags.NonPublic Or _
                                              Reflection.BindingFlags.Instance, _
                                              Nothing, _
-                                             page1ButonGrp, _
+                                             page1ButtonGrp, _
                                              New Object() {System.EventArgs.Empty})
         Me.SetButtonEnabled()
 
-        ' DISPLAY_FLOOR is reused here as a toolbar index for the hosted page-number
-        ' NumericUpDown. It also sets how many rows the floor grid shows, so changing it for
-        ' either use changes the other.
-        Dim binding As ToolStripControlHost = CType(page1Buton.GetCurrentParent().Items(DISPLAY_FLOOR), ToolStripControlHost)
+        Dim binding As ToolStripControlHost = CType(page1Button.GetCurrentParent().Items(PreviewPageNumberIndex), ToolStripControlHost)
         Dim NumericPage As NumericUpDown = CType(binding.Control, NumericUpDown)
         Me.ShowPage(CInt(NumericPage.Value))
 
@@ -662,18 +663,18 @@ ShowPreview:
         Me.PreviewDialog.PrintPreviewControl.AutoZoom = True
 
         ' Clickイベントを発生
-        Dim page2Buton As ToolStripItem = CType(sender, ToolStripItem)
-        Dim page2ButonGrp As ToolStripButton = CType(page2Buton.GetCurrentParent().Items(4), ToolStripButton)
-        page2ButonGrp.GetType().InvokeMember("OnClick", _
+        Dim page2Button As ToolStripItem = CType(sender, ToolStripItem)
+        Dim page2ButtonGrp As ToolStripButton = CType(page2Button.GetCurrentParent().Items(4), ToolStripButton)
+        page2ButtonGrp.GetType().InvokeMember("OnClick", _
                                              Reflection.BindingFlags.InvokeMethod Or _
                                              Reflection.BindingFlags.NonPublic Or _
                                              Reflection.BindingFlags.Instance, _
                                              Nothing, _
-                                             page2ButonGrp, _
+                                             page2ButtonGrp, _
                                              New Object() {System.EventArgs.Empty})
         Me.SetButtonEnabled()
 
-        Dim binding As ToolStripControlHost = CType(page2Buton.GetCurrentParent().Items(DISPLAY_FLOOR), ToolStripControlHost)
+        Dim binding As ToolStripControlHost = CType(page2Button.GetCurrentParent().Items(PreviewPageNumberIndex), ToolStripControlHost)
         Dim NumericPage As NumericUpDown = CType(binding.Control, NumericUpDown)
 
         ' 例外処理
@@ -708,8 +709,8 @@ ShowPreview:
     Public Sub ToolButtonPrev_Click(sender As Object, e As EventArgs) Handles ToolButtonPrev.Click
         Me.PanelPage.Focus()
 
-        Dim nextButon As ToolStripItem = CType(sender, ToolStripItem)
-        Dim binding As ToolStripControlHost = CType(nextButon.GetCurrentParent().Items(DISPLAY_FLOOR), ToolStripControlHost)
+        Dim prevButton As ToolStripItem = CType(sender, ToolStripItem)
+        Dim binding As ToolStripControlHost = CType(prevButton.GetCurrentParent().Items(PreviewPageNumberIndex), ToolStripControlHost)
         Dim NumericPage As NumericUpDown = CType(binding.Control, NumericUpDown)
         If NumericPage.Value > 1 Then NumericPage.Value -= 1
         Me.SetButtonEnabled()
@@ -719,8 +720,8 @@ ShowPreview:
     Public Sub ToolButtonNext_Click(sender As Object, e As EventArgs) Handles ToolButtonNext.Click
         Me.PanelPage.Focus()
 
-        Dim nextButon As ToolStripItem = CType(sender, ToolStripItem)
-        Dim binding As ToolStripControlHost = CType(nextButon.GetCurrentParent().Items(DISPLAY_FLOOR), ToolStripControlHost)
+        Dim nextButton As ToolStripItem = CType(sender, ToolStripItem)
+        Dim binding As ToolStripControlHost = CType(nextButton.GetCurrentParent().Items(PreviewPageNumberIndex), ToolStripControlHost)
         Dim NumericPage As NumericUpDown = CType(binding.Control, NumericUpDown)
 
         If NumericPage.Value < Me.MyProjectPrint.MyPageCounter Then NumericPage.Value += 1
@@ -733,14 +734,14 @@ ShowPreview:
         Me.PanelPage.Focus()
 
         ' Clickイベントを発生
-        Dim closeButon As ToolStripItem = CType(sender, ToolStripItem)
-        Dim closeButonGrp As ToolStripButton = CType(closeButon.GetCurrentParent().Items(9), ToolStripButton)
-        closeButonGrp.GetType().InvokeMember("OnClick", _
+        Dim closeButton As ToolStripItem = CType(sender, ToolStripItem)
+        Dim closeButtonGrp As ToolStripButton = CType(closeButton.GetCurrentParent().Items(9), ToolStripButton)
+        closeButtonGrp.GetType().InvokeMember("OnClick", _
                                              Reflection.BindingFlags.InvokeMethod Or _
                                              Reflection.BindingFlags.NonPublic Or _
                                              Reflection.BindingFlags.Instance, _
                                              Nothing, _
-                                             closeButonGrp, _
+                                             closeButtonGrp, _
                                              New Object() {System.EventArgs.Empty})
 
     End Sub
@@ -763,7 +764,7 @@ ShowPreview:
         Me.ToolButtonZoomI.Enabled = Me.PreviewDialog.PrintPreviewControl.Zoom < PreviewZoomMax
 
         Dim toolStrip As ToolStrip = CType(Me.PreviewDialog.Controls(1), ToolStrip)
-        Dim binding As ToolStripControlHost = CType(toolStrip.Items(DISPLAY_FLOOR), ToolStripControlHost)
+        Dim binding As ToolStripControlHost = CType(toolStrip.Items(PreviewPageNumberIndex), ToolStripControlHost)
         Dim NumericPage As NumericUpDown = CType(binding.Control, NumericUpDown)
         Me.ToolButtonPrev.Enabled = NumericPage.Value > 1
         ' Next is enabled while another full view remains. Example: 7 pages in two-page view
@@ -772,7 +773,7 @@ ShowPreview:
 
     End Sub
 
-    Private Function GetToolStripButton(ByVal txt As String, ByVal name As String) As Object
+    Private Function GetToolStripButton(ByVal txt As String, ByVal name As String) As ToolStripButton
 
         Dim assm As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly
         Dim ts As New ToolStripButton
@@ -785,7 +786,7 @@ ShowPreview:
         Return ts
 
     End Function
-    Private Function GetToolStripLabel(ByVal txt As String) As Object
+    Private Function GetToolStripLabel(ByVal txt As String) As ToolStripLabel
 
         Dim ts As New ToolStripLabel
         ts.AutoSize = True : ts.AutoToolTip = False
@@ -870,13 +871,13 @@ ShowPreview:
             CommonGui.InitGridView(DgvFloor)
             CommonGui.JustGridView(DgvFloor, DISPLAY_FLOOR)
             .Rows.Clear()
-            .Columns(0).ReadOnly = True : .Columns(1).ReadOnly = True : .Columns(2).ReadOnly = True
-            .Columns(0).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-            .Columns(1).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
-            .Columns(2).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns(ColumnIndexType.名称).ReadOnly = True : .Columns(ColumnIndexType.パス).ReadOnly = True : .Columns(ColumnIndexType.階高).ReadOnly = True
+            .Columns(ColumnIndexType.名称).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns(ColumnIndexType.パス).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            .Columns(ColumnIndexType.階高).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
 
-            .Columns(0).DefaultCellStyle.ForeColor = Color.Black
-            .Columns(0).DefaultCellStyle.BackColor = Color.LightGreen
+            .Columns(ColumnIndexType.名称).DefaultCellStyle.ForeColor = Color.Black
+            .Columns(ColumnIndexType.名称).DefaultCellStyle.BackColor = Color.LightGreen
 
         End With
 
@@ -888,13 +889,13 @@ ShowPreview:
             CommonGui.InitGridView(DgvCrude)
             CommonGui.JustGridView(DgvCrude, DISPLAY_CRUDE)
             .Rows.Clear()
-            .Columns(0).ReadOnly = True : .Columns(1).ReadOnly = True : .Columns(2).ReadOnly = True
-            .Columns(0).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-            .Columns(1).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
-            .Columns(2).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns(ColumnIndexType.名称).ReadOnly = True : .Columns(ColumnIndexType.パス).ReadOnly = True : .Columns(ColumnIndexType.階高).ReadOnly = True
+            .Columns(ColumnIndexType.名称).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns(ColumnIndexType.パス).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            .Columns(ColumnIndexType.階高).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
 
-            .Columns(0).DefaultCellStyle.ForeColor = Color.Black
-            .Columns(0).DefaultCellStyle.BackColor = Color.LightGreen
+            .Columns(ColumnIndexType.名称).DefaultCellStyle.ForeColor = Color.Black
+            .Columns(ColumnIndexType.名称).DefaultCellStyle.BackColor = Color.LightGreen
 
         End With
 
@@ -913,20 +914,20 @@ ShowPreview:
 
         ' フロアー
         With DgvFloor
-            .Columns(1).HeaderCell.Value = "ファイル名"
+            .Columns(ColumnIndexType.パス).HeaderCell.Value = "ファイル名"
             .Rows.Clear()
             For i = 0 To MyProject.FloorList.Count - 1
                 .Rows.Add()
-                .Item(0, i).Value = MyProject.FloorList(i).DataName
-                .Item(1, i).Value = IO.Path.GetFileName(MyProject.FloorList(i).PathValue)
-                .Item(2, i).Value = MyProject.FloorList(i).HeightValue
-                .Item(1, i).ToolTipText = MyProject.FloorList(i).PathValue
+                .Item(ColumnIndexType.名称, i).Value = MyProject.FloorList(i).DataName
+                .Item(ColumnIndexType.パス, i).Value = IO.Path.GetFileName(MyProject.FloorList(i).PathValue)
+                .Item(ColumnIndexType.階高, i).Value = MyProject.FloorList(i).HeightValue
+                .Item(ColumnIndexType.パス, i).ToolTipText = MyProject.FloorList(i).PathValue
                 ' A non-empty ErrorText shows the grid's error icon with the message as its tip.
-                .Item(1, i).ErrorText = GetErrorTextFromDataFile(MyProject.FloorList(i).PathValue)
+                .Item(ColumnIndexType.パス, i).ErrorText = GetErrorTextFromDataFile(MyProject.FloorList(i).PathValue)
 
                 ' Rows with PathCheck set are greyed in the file and height columns.
-                .Item(1, i).Style.ForeColor = If(MyProject.FloorList(i).PathCheck, Color.Gray, Color.Black)
-                .Item(2, i).Style.ForeColor = If(MyProject.FloorList(i).PathCheck, Color.Gray, Color.Black)
+                .Item(ColumnIndexType.パス, i).Style.ForeColor = If(MyProject.FloorList(i).PathCheck, Color.Gray, Color.Black)
+                .Item(ColumnIndexType.階高, i).Style.ForeColor = If(MyProject.FloorList(i).PathCheck, Color.Gray, Color.Black)
             Next
             CommonGui.JustGridView(DgvFloor, DISPLAY_FLOOR)
             .ClearSelection()
@@ -934,18 +935,18 @@ ShowPreview:
 
         ' 雑工事
         With DgvCrude
-            .Columns(1).HeaderCell.Value = "ファイル名"
+            .Columns(ColumnIndexType.パス).HeaderCell.Value = "ファイル名"
             .Rows.Clear()
             For i = 0 To MyProject.CrudeList.Count - 1
                 .Rows.Add()
-                .Item(0, i).Value = MyProject.CrudeList(i).DataName
-                .Item(1, i).Value = IO.Path.GetFileName(MyProject.CrudeList(i).PathValue)
-                .Item(2, i).Value = String.Empty
-                .Item(1, i).ToolTipText = MyProject.CrudeList(i).PathValue
-                .Item(1, i).ErrorText = GetErrorTextFromDataFile(MyProject.CrudeList(i).PathValue)
+                .Item(ColumnIndexType.名称, i).Value = MyProject.CrudeList(i).DataName
+                .Item(ColumnIndexType.パス, i).Value = IO.Path.GetFileName(MyProject.CrudeList(i).PathValue)
+                .Item(ColumnIndexType.階高, i).Value = String.Empty
+                .Item(ColumnIndexType.パス, i).ToolTipText = MyProject.CrudeList(i).PathValue
+                .Item(ColumnIndexType.パス, i).ErrorText = GetErrorTextFromDataFile(MyProject.CrudeList(i).PathValue)
 
-                .Item(1, i).Style.ForeColor = If(MyProject.CrudeList(i).PathCheck, Color.Gray, Color.Black)
-                .Item(2, i).Style.ForeColor = If(MyProject.CrudeList(i).PathCheck, Color.Gray, Color.Black)
+                .Item(ColumnIndexType.パス, i).Style.ForeColor = If(MyProject.CrudeList(i).PathCheck, Color.Gray, Color.Black)
+                .Item(ColumnIndexType.階高, i).Style.ForeColor = If(MyProject.CrudeList(i).PathCheck, Color.Gray, Color.Black)
             Next
             CommonGui.JustGridView(DgvCrude, DISPLAY_CRUDE)
             .ClearSelection()
@@ -1110,8 +1111,7 @@ ShowPreview:
                 Throw New System.ComponentModel.Win32Exception(Marshal.GetLastWin32Error)
             End If
             'dwLevelを元にPRINTER_INFO_2にマーシャユニングする。
-            Dim pi As PRINTER_INFO_2 = CType(Marshal.PtrToStructure(lPrinterInfo, GetType(PRINTER_INFO_2)), PRINTER_INFO_2)
-            Return pi
+            Return CType(Marshal.PtrToStructure(lPrinterInfo, GetType(PRINTER_INFO_2)), PRINTER_INFO_2)
         Finally
             ClosePrinter(hPrinter)
             ' FreeHGlobal on IntPtr.Zero does nothing, so this also holds when allocation never
