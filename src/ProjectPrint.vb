@@ -38,7 +38,7 @@ Public Class ProjectPrint
   ''' </summary>
   Private MyOutputKokuLine(Prn.Koku.ColCountDetail - 1) As Integer
   Private MyOutputKokuList(Prn.Koku.ColCountDetail - 1) As OutputDataCollection
-  Private StringFormat As String
+  Private ValueFormat As String
 
   Private SaveFloorName As String = String.Empty
 
@@ -81,9 +81,9 @@ Public Class ProjectPrint
         ' The third section is empty, so a zero value prints as a blank cell. Because a negative
         ' section is given, negatives print without a minus sign. For example, 1234.5 prints as
         ' 1,234.500.
-        Me.StringFormat = "#,0.000;#,0.000;#"
+        Me.ValueFormat = "#,0.000;#,0.000;#"
       Case ProjectPrint.PrintModeType.SekisanWaku, ProjectPrint.PrintModeType.SekisanKoku
-        Me.StringFormat = "#,0.00;#,0.00;#"
+        Me.ValueFormat = "#,0.00;#,0.00;#"
     End Select
     Dim mySetting As ProjectSetting = ProjectIO.LoadSetting()
     ' Fonts and formats are created once and kept until EndPrint disposes them, so EndPrint must
@@ -121,7 +121,7 @@ Public Class ProjectPrint
 
     Dim filePath As String
     Dim crudePath As String
-    Dim crudeName As String
+    Dim crudeFile As String
     For index As Integer = 0 To Me.PrintProject.FloorList.Count - 1
       filePath = Me.PrintProject.FloorList(index).PathValue
       If String.IsNullOrEmpty(filePath) Then
@@ -152,21 +152,21 @@ Public Class ProjectPrint
       If String.IsNullOrEmpty(crudePath) Then
         Continue For
       End If
-      crudeName = Path.GetDirectoryName(crudePath) + "\" + Path.GetFileNameWithoutExtension(crudePath)
+      crudeFile = Path.GetDirectoryName(crudePath) + "\" + Path.GetFileNameWithoutExtension(crudePath)
       Select Case Me.PrintMode
         Case ProjectPrint.PrintModeType.KutaiWaku, ProjectPrint.PrintModeType.KutaiKoku
-          crudeName += ".PXAB"
+          crudeFile += ".PXAB"
         Case ProjectPrint.PrintModeType.SekisanWaku, ProjectPrint.PrintModeType.SekisanKoku
-          crudeName += ".PXAS"
+          crudeFile += ".PXAS"
       End Select
-      If File.Exists(crudeName) = False Then
+      If File.Exists(crudeFile) = False Then
         Continue For
       End If
       Select Case Me.PrintMode
         Case ProjectPrint.PrintModeType.KutaiWaku, ProjectPrint.PrintModeType.SekisanWaku
-          Me.AddCollectionFromCsvWaku(Me.PrintProject.CrudeList(index).DataName, crudeName)
+          Me.AddCollectionFromCsvWaku(Me.PrintProject.CrudeList(index).DataName, crudeFile)
         Case ProjectPrint.PrintModeType.KutaiKoku, ProjectPrint.PrintModeType.SekisanKoku
-          Me.AddCollectionFromCsvKoku(Me.PrintProject.CrudeList(index).DataName, crudeName)
+          Me.AddCollectionFromCsvKoku(Me.PrintProject.CrudeList(index).DataName, crudeFile)
         Case Else
       End Select
     Next
@@ -388,11 +388,11 @@ Public Class ProjectPrint
       If String.IsNullOrEmpty(headerList(index)) Then
         Continue For
       End If
-      Me.DrawFieldText(g, Prn.ColIndexDetail + index, Prn.RowIndexDetail + rowIndex, Me.StringFormatFar, String.Format("{0:" + Me.StringFormat + "}", output.M2Value(index)))
+      Me.DrawFieldText(g, Prn.ColIndexDetail + index, Prn.RowIndexDetail + rowIndex, Me.StringFormatFar, String.Format("{0:" + Me.ValueFormat + "}", output.M2Value(index)))
     Next
-    Me.DrawFieldText(g, Prn.ColIndexTotal, Prn.RowIndexDetail + rowIndex, Me.StringFormatFar, String.Format("{0:" + Me.StringFormat + "}", output.M2Total))
+    Me.DrawFieldText(g, Prn.ColIndexTotal, Prn.RowIndexDetail + rowIndex, Me.StringFormatFar, String.Format("{0:" + Me.ValueFormat + "}", output.M2Total))
     If Me.PrintM3 Then
-      Me.DrawFieldText(g, Prn.ColIndexM3, Prn.RowIndexDetail + rowIndex, Me.StringFormatFar, String.Format("{0:" + Me.StringFormat + "}", output.M3Value))
+      Me.DrawFieldText(g, Prn.ColIndexM3, Prn.RowIndexDetail + rowIndex, Me.StringFormatFar, String.Format("{0:" + Me.ValueFormat + "}", output.M3Value))
     End If
     ' Subtotal and total rows get a black rule across the full width. Element rows get a gray rule
     ' that starts at the element column.
@@ -428,8 +428,8 @@ Public Class ProjectPrint
       Me.GridSizeW = (settings.PaperSize.Height - Me.MarginL - Me.MarginR) / Prn.ColCountGrid
       Me.GridSizeH = (settings.PaperSize.Width - Me.MarginT - Me.MarginB) / Prn.RowCountGrid
     Else
-      Me.GridSizeW = (settings.PaperSize.Width - Me.MarginL - Me.MarginR) * 1.0F / Prn.ColCountGrid
-      Me.GridSizeH = (settings.PaperSize.Height - Me.MarginT - Me.MarginB) * 1.0F / Prn.RowCountGrid
+      Me.GridSizeW = (settings.PaperSize.Width - Me.MarginL - Me.MarginR) / Prn.ColCountGrid
+      Me.GridSizeH = (settings.PaperSize.Height - Me.MarginT - Me.MarginB) / Prn.RowCountGrid
     End If
 
 
@@ -778,16 +778,17 @@ Public Class ProjectPrint
     Dim outputElement As OutputData
     Dim outputTotal As OutputData
     Dim outputAll As OutputData
-    Dim shu1 As String() = Nothing
+    Dim headerFields As String() = Nothing
     Dim offset As Integer = 0
     Do While myParser.EndOfData = False
-      shu1 = myParser.ReadFields()
+      headerFields = myParser.ReadFields()
       If Me.PrintM3 Then
-        ' offset puts the ㎥ column on the last header field: Csv.ColIndexM3 - offset = shu1.Count
-        ' - 1. Data rows are read by the header's positions, so they must line up with it.
-        offset = Csv.ColIndexM3 - shu1.Count + 1
+        ' offset puts the ㎥ column on the last header field: Csv.ColIndexM3 - offset =
+        ' headerFields.Count - 1. Data rows are read by the header's positions, so they must line
+        ' up with it.
+        offset = Csv.ColIndexM3 - headerFields.Count + 1
       Else
-        offset = Csv.ColIndexM3 - shu1.Count + 2
+        offset = Csv.ColIndexM3 - headerFields.Count + 2
       End If
       Exit Do
     Loop
@@ -802,8 +803,8 @@ Public Class ProjectPrint
       ' one is ㎥. 13-field header without ㎥: offset = 13 - 13 + 2 = 2 and the bound is 12 - 2 - 0
       ' = 10, so columns 2..12. 14-field header with ㎥: offset = 13 - 14 + 1 = 0 and the bound is
       ' 12 - 0 - 2 = 10, so columns 2..12, with ㎥ read from column 13.
-      For indexDetail = 0 To Csv.ColCountDetail - offset - CInt(IIf(Me.PrintM3, 2, 0))
-        indexShu = Me.PrintProject.ShuNameList.IndexOf(shu1(Csv.ColIndexDetail + indexDetail))
+      For indexDetail = 0 To Csv.ColCountDetail - offset - If(Me.PrintM3, 2, 0)
+        indexShu = Me.PrintProject.ShuNameList.IndexOf(headerFields(Csv.ColIndexDetail + indexDetail))
         If indexShu >= 0 Then
           outputElement.M2Value(indexShu) += CDbl(currentFields(Csv.ColIndexDetail + indexDetail))
           outputElement.M2Total += CDbl(currentFields(Csv.ColIndexDetail + indexDetail))
@@ -835,14 +836,14 @@ Public Class ProjectPrint
     Dim outputElement As OutputData
     Dim outputTotal As OutputData
     Dim outputAll As OutputData
-    Dim shu1 As String() = Nothing
+    Dim headerFields As String() = Nothing
     Dim offset As Integer = 0
     Do While myParser.EndOfData = False
-      shu1 = myParser.ReadFields()
+      headerFields = myParser.ReadFields()
       If Me.PrintM3 Then
-        offset = Csv.ColIndexM3 - shu1.Count + 1
+        offset = Csv.ColIndexM3 - headerFields.Count + 1
       Else
-        offset = Csv.ColIndexM3 - shu1.Count + 2
+        offset = Csv.ColIndexM3 - headerFields.Count + 2
       End If
       Exit Do
     Loop
@@ -857,7 +858,7 @@ Public Class ProjectPrint
         outputAll = Me.MyOutputDataList.GetDetail(String.Empty, String.Empty)
         ' Same bound as in AddCollectionFromCsvWaku. Every value column is added into this row's
         ' zone column, whatever its header says.
-        For indexDetail = 0 To Csv.ColCountDetail - offset - CInt(IIf(Me.PrintM3, 2, 0))
+        For indexDetail = 0 To Csv.ColCountDetail - offset - If(Me.PrintM3, 2, 0)
           outputElement.M2Value(kouIndex) += CDbl(currentFields(Csv.ColIndexDetail + indexDetail))
           outputElement.M2Total += CDbl(currentFields(Csv.ColIndexDetail + indexDetail))
           outputTotal.M2Value(kouIndex) += CDbl(currentFields(Csv.ColIndexDetail + indexDetail))
@@ -875,8 +876,8 @@ Public Class ProjectPrint
         outputElement = Me.MyOutputKokuList(kouIndex).GetDetail(floorName, currentFields(Csv.ColIndexElement))
         outputTotal = Me.MyOutputKokuList(kouIndex).GetDetail(floorName, String.Empty)
         outputAll = Me.MyOutputKokuList(kouIndex).GetDetail(String.Empty, String.Empty)
-        For indexDetail = 0 To Csv.ColCountDetail - offset - CInt(IIf(Me.PrintM3, 2, 0))
-          indexShu = Me.PrintProject.ShuNameList.IndexOf(shu1(Csv.ColIndexDetail + indexDetail))
+        For indexDetail = 0 To Csv.ColCountDetail - offset - If(Me.PrintM3, 2, 0)
+          indexShu = Me.PrintProject.ShuNameList.IndexOf(headerFields(Csv.ColIndexDetail + indexDetail))
           If indexShu >= 0 Then
             outputElement.M2Value(indexShu) += CDbl(currentFields(Csv.ColIndexDetail + indexDetail))
             outputElement.M2Total += CDbl(currentFields(Csv.ColIndexDetail + indexDetail))
@@ -908,7 +909,7 @@ Public Class ProjectPrint
     ' Floor order is found by stripping digits. 基礎 = 100, BnF = 300 - n, nF = 300 + n, PHnF = 400
     ' + n, 雑工事 = 500. A name holding 基礎 after its first character gets 101, and everything else
     ' gets 900. Example order: B2F (298), B1F (299), 1F (301), 10F (310), PH1F (401).
-    Select Case System.Text.RegularExpressions.Regex.Replace(data1.FloorName, "[0-9]", "")
+    Select Case Regex.Replace(data1.FloorName, "[0-9]", "")
       Case "基礎"
         order1 = 100
       Case "BF"
@@ -930,7 +931,7 @@ Public Class ProjectPrint
         End If
     End Select
     Dim order2 As Integer
-    Select Case System.Text.RegularExpressions.Regex.Replace(data2.FloorName, "[0-9]", "")
+    Select Case Regex.Replace(data2.FloorName, "[0-9]", "")
       Case "基礎"
         order2 = 100
       Case "BF"
