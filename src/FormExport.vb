@@ -248,7 +248,7 @@ Public Class FormExport
                 prjTreeNode.Nodes.Add(DispChildNode(myFloor.DataName, myFloor.PathCheck, myFloor.PathValue))
             Next
 
-            ' crude_fileを展開する
+            ' 雑工事を展開する
             For Each myCrude As Crude In myProject.CrudeList
                 prjTreeNode.Nodes.Add(DispChildNode(myCrude.DataName, myCrude.PathCheck, myCrude.PathValue))
             Next
@@ -350,7 +350,7 @@ Public Class FormExport
                 myFloor.PathValue = ExportChildNode(myProject.ProjectName, myFloor.PathCheck, myFloor.PathValue)
             Next
 
-            ' 荒地図の処理
+            ' 雑工事の処理
             For Each myCrude As Crude In myProject.CrudeList
                 myCrude.PathValue = ExportChildNode(myProject.ProjectName, myCrude.PathCheck, myCrude.PathValue)
             Next

@@ -172,7 +172,7 @@ Public Class FormImport
                 projectNode.Nodes.Add(projectChildNode)
             Next
 
-            '原油のノードをセットする
+            '雑工事のノードをセットする
             For Each myCrude As Crude In myProject.CrudeList
                 Dim projectChildNode As TreeNode
                 projectChildNode = DispChildNode(myCrude.DataName, myCrude.PathCheck, myCrude.PathValue, existsProject)
@@ -189,7 +189,7 @@ Public Class FormImport
         BtnImport.Enabled = BtnAllDeselect.Enabled
     End Sub
 
-    '子ノード表示処理(フロア、油種)
+    '子ノード表示処理(フロア、雑工事)
     Private Function DispChildNode(ByVal dataName As String, ByVal pathCheck As Boolean, ByVal pathValue As String, ByVal isDuplicate As Boolean) As TreeNode
         'プロジェクトのノードをセットする
         Dim projectNode As TreeNode = CreateTreeNode(dataName, isDuplicate, True)
@@ -260,7 +260,7 @@ Public Class FormImport
             For Each floorItem As Floor In myImportProject.FloorList
                 floorItem.PathValue = ImportChildNode(myImportFolderName, floorItem.PathCheck, floorItem.PathValue)
             Next
-            '原油の全てのファイルについて実行する
+            '雑工事の全てのファイルについて実行する
             For Each crudeItem As Crude In myImportProject.CrudeList
                 crudeItem.PathValue = ImportChildNode(myImportFolderName, crudeItem.PathCheck, crudeItem.PathValue)
             Next
@@ -276,7 +276,7 @@ Public Class FormImport
         Threading.Thread.Sleep(1000)
     End Sub
 
-    '子ノードのインポート処理(フロア、油種)
+    '子ノードのインポート処理(フロア、雑工事)
     Private Function ImportChildNode(ByVal folderName As String, ByVal pathCheck As Boolean, ByVal pathValue As String) As String
         ' An empty data path stays empty and copies nothing.
         If (String.IsNullOrEmpty(pathValue)) Then Return Nothing
