@@ -75,9 +75,9 @@ Public Class FormDelete
     ''' <remarks>ダイアログ表示処理</remarks>
     Public Shared Shadows Function Show() As System.Windows.Forms.DialogResult
 
-        Using prgDlg As New FormDelete
+        Using deleteDialog As New FormDelete
             ' LabelMessage1 keeps its designer placeholder text and no icon image is set on this path.
-            Return prgDlg.ShowDialog()
+            Return deleteDialog.ShowDialog()
         End Using
 
     End Function
@@ -89,25 +89,25 @@ Public Class FormDelete
     ''' <remarks>ダイアログを表示するメソッド</remarks>
     Public Shared Shadows Function Show(ByVal text As String) As System.Windows.Forms.DialogResult
 
-        Dim prgDlg As New FormDelete
-        prgDlg.LabelMessage1.Text = text
+        Dim deleteDialog As New FormDelete
+        deleteDialog.LabelMessage1.Text = text
         ' The bitmap matches the picture box size, so the icon drawn at 0,0 is shown without
         ' scaling.
-        Dim MessageImage As New Bitmap(prgDlg.PictureBoxIcon.Width, prgDlg.PictureBoxIcon.Height)
+        Dim MessageImage As New Bitmap(deleteDialog.PictureBoxIcon.Width, deleteDialog.PictureBoxIcon.Height)
         Using g As Graphics = Graphics.FromImage(MessageImage)
             g.DrawIcon(System.Drawing.SystemIcons.Question, 0, 0)
         End Using
         ' The Graphics object is already disposed here, but the bitmap stays alive because the
         ' picture box still uses it.
-        prgDlg.PictureBoxIcon.Image = MessageImage
+        deleteDialog.PictureBoxIcon.Image = MessageImage
 
         'ActiveControl と TabIndex の違いとは？
-        prgDlg.ActiveControl = prgDlg.BtnNo
+        deleteDialog.ActiveControl = deleteDialog.BtnNo
 
         ' Yes or No comes from the buttons' DialogResult, and closing from the title bar returns
         ' Cancel. The closed dialog and its icon are released here.
-        Dim result As DialogResult = prgDlg.ShowDialog()
-        prgDlg.Dispose() : MessageImage.Dispose()
+        Dim result As DialogResult = deleteDialog.ShowDialog()
+        deleteDialog.Dispose() : MessageImage.Dispose()
         Return result
 
     End Function

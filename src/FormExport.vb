@@ -58,7 +58,7 @@ Public Class FormExport
 
     ' エクスポート先のフォルダ選択
     Private Sub BtnExportDir_Click(sender As Object, e As EventArgs)
-        Dim selectedPath As String = CStr(SelectExportFolder(LabelExportFolder.Text))
+        Dim selectedPath As String = SelectExportFolder(LabelExportFolder.Text)
         If Not String.IsNullOrEmpty(selectedPath) Then
             LabelExportFolder.Text = selectedPath
         End If
@@ -484,25 +484,25 @@ Public Class FormExport
     End Function
 
     ' エクスポート先のフォルダを選択する
-    Private Function SelectExportFolder(defaultDir As String) As Object
+    Private Function SelectExportFolder(defaultDir As String) As String
 
-        Dim openFileDiag As New FolderBrowserDialog
+        Dim folderBrowserDialog As New FolderBrowserDialog
 
         ' ダイアログ上部の説明テキスト
-        openFileDiag.Description = "エクスポート先のフォルダを指定してください。"
+        folderBrowserDialog.Description = "エクスポート先のフォルダを指定してください。"
 
         ' ルートフォルダ 選択範囲を制限する
-        openFileDiag.RootFolder = Environment.SpecialFolder.Desktop
+        folderBrowserDialog.RootFolder = Environment.SpecialFolder.Desktop
 
         '最初に選択するフォルダ
-        openFileDiag.SelectedPath = defaultDir
+        folderBrowserDialog.SelectedPath = defaultDir
 
         ' 新しいフォルダを作成するボタンを表示する
-        openFileDiag.ShowNewFolderButton = True
+        folderBrowserDialog.ShowNewFolderButton = True
 
         ' ダイアログを表示する
-        If (openFileDiag.ShowDialog(Me) = DialogResult.OK) Then
-            Return openFileDiag.SelectedPath
+        If (folderBrowserDialog.ShowDialog(Me) = DialogResult.OK) Then
+            Return folderBrowserDialog.SelectedPath
         End If
 
         Return String.Empty

@@ -48,7 +48,7 @@ Public Class FormPorjectList
     Private Sub BtnOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOpen.Click
         ' The hidden No column holds the collection index that DispProject wrote for the row. The
         ' buttons are enabled only when the list has rows, so CurrentRow is set here.
-        Dim indexNo As Integer = DgvProjectList.Item(0, DgvProjectList.CurrentRow.Index).Value  '対象Noを取り出す
+        Dim indexNo As Integer = DgvProjectList.Item(ColumnIndexType.IndexNo, DgvProjectList.CurrentRow.Index).Value  '対象Noを取り出す
         Dim ret As DialogResult
 
         Dim openProjectForm As New FormDetail(MyProjectCollection(indexNo))
@@ -103,7 +103,7 @@ Public Class FormPorjectList
     ''' <remarks></remarks>
     Private Sub BtnMod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnMod.Click
         Dim ret As DialogResult
-        Dim indexNo As Integer = DgvProjectList.Item(0, DgvProjectList.CurrentRow.Index).Value
+        Dim indexNo As Integer = DgvProjectList.Item(ColumnIndexType.IndexNo, DgvProjectList.CurrentRow.Index).Value
 
         '更新前のデータのシリアライズコピー
         Dim curProject As Project
@@ -133,7 +133,7 @@ Public Class FormPorjectList
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub BtnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDelete.Click
-        Dim indexNo As Integer = DgvProjectList.Item(0, DgvProjectList.CurrentRow.Index).Value
+        Dim indexNo As Integer = DgvProjectList.Item(ColumnIndexType.IndexNo, DgvProjectList.CurrentRow.Index).Value
         Dim projectName As String = MyProjectCollection.Item(indexNo).ProjectName
         Dim ret = FormDelete.Show(projectName)
         Select Case ret
@@ -254,7 +254,7 @@ Public Class FormPorjectList
             Exit Sub
         End If
 
-        Dim indexNo As Integer = DgvProjectList.Item(0, DgvProjectList.CurrentRow.Index).Value  '対象Noを取り出す
+        Dim indexNo As Integer = DgvProjectList.Item(ColumnIndexType.IndexNo, DgvProjectList.CurrentRow.Index).Value  '対象Noを取り出す
 
         Dim strPath As String
         For Each targetFloor As Floor In MyProjectCollection.Item(indexNo).FloorList

@@ -49,23 +49,16 @@ Public Class FormSetting
     End Sub
 
     Private Sub TextFontSizeTitle_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextFontSizeField.TextChanged, TextFontSizeTitle.TextChanged
-        Dim Text As ExTextBox
-        Dim temp As String
-        Dim tempVal As Double
-
-        Text = DirectCast(sender, ExTextBox)
-
-        temp = Text.Text
-        tempVal = Val(temp)
+        Dim tb As ExTextBox = DirectCast(sender, ExTextBox)
 
         ' Val turns any text into a number, and "0" drops leading zeros, so "07" becomes "7" and
         ' an empty box becomes "0". This keeps the box from ever being empty, which lets CInt in
         ' SaveSetting succeed.
-        Text.Text = tempVal.ToString("0")
+        tb.Text = Val(tb.Text).ToString("0")
 
         ' Replacing Text moves the caret to the start, so it is put back at the end and the next
         ' digit is appended.
-        Text.SelectionStart = Text.Text.Length
+        tb.SelectionStart = tb.Text.Length
 
     End Sub
 
@@ -126,15 +119,15 @@ Public Class FormSetting
         '用紙サイズを設定する
         Me.ComboPaperSize.SelectedIndex = -1
         For index As Integer = 0 To ComboPaperSize.Items.Count - 1
-            Dim temp As String = CType(ComboPaperSize.Items(index), String)
-            If temp = MyProjectSetting.PaperName Then
+            Dim paperName As String = CType(ComboPaperSize.Items(index), String)
+            If paperName = MyProjectSetting.PaperName Then
                 ComboPaperSize.SelectedIndex = index
                 Exit For
             Else
                 ' The first "A4" paper is only a fallback while no exact match has been found. A
                 ' later exact match still overrides it and ends the loop. If there is neither,
                 ' nothing is selected and an empty paper name is saved.
-                If temp.StartsWith("A4") = True AndAlso ComboPaperSize.SelectedIndex = -1 Then
+                If paperName.StartsWith("A4") = True AndAlso ComboPaperSize.SelectedIndex = -1 Then
                     ComboPaperSize.SelectedIndex = index
                 End If
             End If
@@ -193,7 +186,7 @@ Public Class FormSetting
     End Sub
 
     Private Function SelectPfeExeFile(ByVal defaultPath As String) As String
-        Dim openSelectProjectFileDialog As New OpenFileDialog()
+        Dim openExeFileDialog As New OpenFileDialog()
 
         Dim oldPath As String
         oldPath = String.Empty
@@ -202,24 +195,24 @@ Public Class FormSetting
             oldPath = Path.GetDirectoryName(defaultPath)
         End If
 
-        openSelectProjectFileDialog.FileName = ""
-        openSelectProjectFileDialog.InitialDirectory = oldPath
-        openSelectProjectFileDialog.Filter = "アプリケーション(*.EXE)|*.exe|すべてのファイル(*.*)|*.*"
-        openSelectProjectFileDialog.FilterIndex = 1
-        openSelectProjectFileDialog.Title = "ひらいだしくんのアプリケーションを選択してください"
-        openSelectProjectFileDialog.RestoreDirectory = True
-        openSelectProjectFileDialog.CheckFileExists = True  'ファイルの存在チェック
-        openSelectProjectFileDialog.CheckPathExists = True  'パスの存在チェック
+        openExeFileDialog.FileName = ""
+        openExeFileDialog.InitialDirectory = oldPath
+        openExeFileDialog.Filter = "アプリケーション(*.EXE)|*.exe|すべてのファイル(*.*)|*.*"
+        openExeFileDialog.FilterIndex = 1
+        openExeFileDialog.Title = "ひらいだしくんのアプリケーションを選択してください"
+        openExeFileDialog.RestoreDirectory = True
+        openExeFileDialog.CheckFileExists = True  'ファイルの存在チェック
+        openExeFileDialog.CheckPathExists = True  'パスの存在チェック
 
-        If (openSelectProjectFileDialog.ShowDialog() = DialogResult.OK) Then
-            Return openSelectProjectFileDialog.FileName
+        If (openExeFileDialog.ShowDialog() = DialogResult.OK) Then
+            Return openExeFileDialog.FileName
         End If
         ' An empty result means the dialog was cancelled, and the caller keeps the old text.
         Return String.Empty
 
     End Function
 
-    Private Function SelectPfeDataDir(ByVal defaultDir As String)
+    Private Function SelectPfeDataDir(ByVal defaultDir As String) As String
         Dim folderBrowserDialog As New FolderBrowserDialog()
 
         'フォルダ選択ダイアログの説明を指定
@@ -242,8 +235,7 @@ Public Class FormSetting
     End Function
 
     Private Function IsErrorExeFile() As Boolean
-        Dim temp As String = Me.TextPfeExePath.Text
-        If System.IO.File.Exists(temp) = False Then
+        If System.IO.File.Exists(Me.TextPfeExePath.Text) = False Then
             ' s(2) declares three elements, indexes 0 to 2.
             Dim s(2) As String
             s(0) = Me.TextPfeExePath.Text

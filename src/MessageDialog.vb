@@ -43,7 +43,7 @@ Public Class MessageDialog
         Me.Close()
     End Sub
 
-    Public Shared Function Show() As DialogResult
+    Public Shared Shadows Function Show() As DialogResult
         Using instance As New MessageDialog
             Return instance.ShowDialog
         End Using
@@ -54,7 +54,7 @@ Public Class MessageDialog
     ''' its panel hidden. text must not be Nothing; lines past the third are dropped and missing
     ''' lines stay empty.
     ''' </summary>
-    Public Shared Function Show(
+    Public Shared Shadows Function Show(
                                     ByVal text As String(),
                                     ByVal caption As String,
                                     ByVal buttons As MessageBoxButtons,
