@@ -48,8 +48,7 @@ Public Class Crude
     ''' Fields are only strings and booleans, so a memberwise copy is already complete.
     ''' </summary>
     Public Function DeepCopy() As Crude
-        Dim clone As Crude = DirectCast(Me.MemberwiseClone(), Crude)
-        Return clone
+        Return DirectCast(Me.MemberwiseClone(), Crude)
     End Function
 
 End Class

@@ -51,8 +51,7 @@ Public Class Floor
     ''' complete.
     ''' </summary>
     Public Function DeepCopy() As Floor
-        Dim clone As Floor = DirectCast(Me.MemberwiseClone(), Floor)
-        Return clone
+        Return DirectCast(Me.MemberwiseClone(), Floor)
     End Function
 
 End Class

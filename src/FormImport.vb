@@ -154,9 +154,9 @@ Public Class FormImport
         For Each myProject As Project In MySrcProjectCollection
             'プロジェクトの重複チェック
             Dim existsProject As Boolean = False
-            For Each myObject As Project In MyDstProjectCollection
+            For Each existingProject As Project In MyDstProjectCollection
                 ' Case is ignored: names differing only in case share one project folder.
-                If (myProject.ProjectName.Equals(myObject.ProjectName, StringComparison.OrdinalIgnoreCase)) Then
+                If (myProject.ProjectName.Equals(existingProject.ProjectName, StringComparison.OrdinalIgnoreCase)) Then
                     existsProject = True
                     Exit For
                 End If

@@ -30,7 +30,7 @@ Public Class FormWizard
         階高 = 2
     End Enum
     '------------------------------------------------------------------------------------------
-    Public Delegate Sub MyDelegate(ByVal dgv As DataGridView)
+    Public Delegate Sub SetCurrentCellCallback(ByVal dgv As DataGridView)
     '------------------------------------------------------------------------------------------
     Private IsShown As Boolean = False
     Private MyProjectCollection As ProjectCollection
@@ -518,7 +518,7 @@ Public Class FormWizard
             If (dgv.CurrentCell.ReadOnly) Then
                 ' CurrentCell cannot be changed inside CurrentCellChanged because that would be a
                 ' reentrant call, so the move to an editable cell runs after this handler returns.
-                Me.BeginInvoke(New MyDelegate(AddressOf Me.SetCurrentCell), dgv)
+                Me.BeginInvoke(New SetCurrentCellCallback(AddressOf Me.SetCurrentCell), dgv)
             End If
         End If
 
@@ -708,7 +708,7 @@ Public Class FormWizard
         Dim dgv As DataGridView = CType(sender, DataGridView)
         If (Not IsNothing(dgv.CurrentCell)) Then
             If (dgv.CurrentCell.ReadOnly) Then
-                Me.BeginInvoke(New MyDelegate(AddressOf Me.SetCurrentCell), dgv)
+                Me.BeginInvoke(New SetCurrentCellCallback(AddressOf Me.SetCurrentCell), dgv)
             End If
         End If
 
