@@ -250,9 +250,9 @@ Public Class ProjectPrint
         Me.MyOutputDataLine += 1
         count += 1
         ' 30 rows per page. MyOutputDataLine keeps its position, so the next PrintPage call
-        ' resumes at the next row.
+        ' resumes at the next row, if any row is left.
         If count >= Prn.RowCountDetail Then
-          e.HasMorePages = True
+          e.HasMorePages = Me.HasRowsLeft()
           Return
         End If
       End If
@@ -284,13 +284,29 @@ Public Class ProjectPrint
           Me.MyOutputKokuLine(indexX) += 1
           count += 1
           If count >= Prn.RowCountDetail Then
-            e.HasMorePages = True
+            e.HasMorePages = Me.HasRowsLeft()
             Return
           End If
         End If
       Loop
     Next
   End Sub
+
+  ''' <summary>
+  ''' True while a row of the main table or of a per-zone table is still to print. Each table ends
+  ''' with its total, which always prints, so a row left is a row for the next page.
+  ''' </summary>
+  Private Function HasRowsLeft() As Boolean
+    If Me.MyOutputDataLine < Me.MyOutputDataList.ListDetail.Count Then
+      Return True
+    End If
+    For index As Integer = 0 To Prn.Koku.ColCountDetail - 1
+      If Me.MyOutputKokuLine(index) < Me.MyOutputKokuList(index).ListDetail.Count Then
+        Return True
+      End If
+    Next
+    Return False
+  End Function
 
   Private Sub PrintTitle(ByVal g As Graphics)
     Dim titleText As String = String.Empty
@@ -418,7 +434,8 @@ Public Class ProjectPrint
     ' printer.
     g.PageUnit = GraphicsUnit.Display
     ' Mono's printer graphics place aligned text wrongly in Display units: on paper, points scaled by 0.72 are the same.
-    If Not preview Then g.PageUnit = GraphicsUnit.Point : g.ScaleTransform(0.72F, 0.72F)
+    ' Mono hands every page the same Graphics, so the scale is set anew rather than added to the last page's.
+    If Not preview Then g.PageUnit = GraphicsUnit.Point : g.ResetTransform() : g.ScaleTransform(0.72F, 0.72F)
     Me.MarginL = settings.Margins.Left
     Me.MarginT = settings.Margins.Top
     Me.MarginR = settings.Margins.Right

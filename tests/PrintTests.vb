@@ -29,6 +29,16 @@ Public Class PrintTests
         Return list
     End Function
 
+    ''' <summary>
+    ''' Adds the floors 3F to lastF, each on the data files of the top floor.
+    ''' </summary>
+    Private Shared Sub AddFloors(p As Project, last As Integer)
+        For n = 3 To last
+            p.AddFloor(n & "F")
+            p.FloorList(p.FloorList.Count - 1).PathValue = p.FloorList(0).PathValue
+        Next
+    End Sub
+
     Private Shared Function Report(p As ProjectPrint) As List(Of OutputData)
         Return CType(GetType(ProjectPrint).GetField("MyOutputDataList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p), OutputDataCollection).ListDetail
     End Function
@@ -154,21 +164,25 @@ Public Class PrintTests
     <Fact>
     Public Sub Job11_PrintShowsThePreviewAndPrintsItToThePrinter()
         Reset()
-        SaveTower()
+        Dim list = SaveTower()
+        Dim p = list(0)
+        ' 59 floor subtotals and the total: two full pages of 30 rows, on landscape paper (the default).
+        AddFloors(p, 58)
+        ProjectIO.SaveProject(list)
         UseStandIns()
         Dim pdfDir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
         Dim before = If(Directory.Exists(pdfDir), Directory.GetFiles(pdfDir).Length, 0)
         Dim previewPages = -1
         FromMain(Of FormDetail)(Function(m) m.BtnOpen,
                 Sub(d)
-                    Answer(Of Form)(Sub(p) DirectCast(p.AcceptButton, Button).PerformClick())
+                    Answer(Of Form)(Sub(f) DirectCast(f.AcceptButton, Button).PerformClick())
                     Answer(Of PrintPreviewDialog)(
                         Sub(v)
                             Dim control = All(Of PrintPreviewControl)(v)(0)
                             For i = 1 To 50
                                 Pump()
-                                Dim pages = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(control)
-                                If pages IsNot Nothing Then previewPages = CType(pages, Array).Length : Exit For
+                                Dim infos = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(control)
+                                If infos IsNot Nothing Then previewPages = CType(infos, Array).Length : Exit For
                             Next
                             Dim bar = All(Of ToolBar)(v)(0)
                             GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
@@ -178,17 +192,26 @@ Public Class PrintTests
                     Click(d.BtnPrint)
                     Click(d.BtnClose)
                 End Sub)
-        Assert.Equal(1, previewPages)
+        Assert.Equal(2, previewPages)
         For i = 1 To 100
             If Directory.Exists(pdfDir) AndAlso Directory.GetFiles(pdfDir).Length > before Then Exit For
             Threading.Thread.Sleep(200)
         Next
         Assert.Equal(before + 1, Directory.GetFiles(pdfDir).Length)
-        ' The printed page holds the report: the grand total and the page number at the right.
         Dim pdf = Directory.GetFiles(pdfDir).OrderBy(Function(x) File.GetLastWriteTime(x)).Last()
-        Dim text = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
-        Assert.Matches("合計 +46\.500 +9\.750 +56\.250", text)
-        Assert.Contains("Page. 1", text)
+        Dim run = Function(tool As String, args As String) Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo(tool, args & " """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        ' Two pages, none empty, each with rows; the grand total and the page number at the right.
+        Dim pages = run("pdftotext", "-layout").Split(ChrW(12)).Where(Function(t) t.Trim() <> "").ToArray()
+        Assert.Equal(2, pages.Length)
+        Assert.All(pages, Sub(t) Assert.Contains("工事名", t))
+        Assert.Matches("合計 +914\.500 +191\.750 +1,106\.250", pages(1))
+        Assert.Contains("Page. 2", pages(1))
+        ' Every page has the paper, orientation and drawing of the first, its words in the same places.
+        ' pdfinfo gives a size and a rotation line for each page: page 2's must equal page 1's.
+        Dim info = run("pdfinfo", "-f 1 -l 9").Split({vbLf}, StringSplitOptions.None).Where(Function(l) l.StartsWith("Page ")).Select(Function(l) l.Substring(l.IndexOf(":"))).ToArray()
+        Assert.Equal(info.Take(info.Length \ 2), info.Skip(info.Length \ 2))
+        Dim words = Text.RegularExpressions.Regex.Split(run("pdftotext", "-bbox"), "<page ").Skip(1).Select(Function(t) Text.RegularExpressions.Regex.Match(t, "<word [^>]*>工事名").Value).ToArray()
+        Assert.Equal(words(0), words(1))
     End Sub
 
     <Fact>
@@ -248,13 +271,12 @@ Public Class PrintTests
         Reset()
         Dim list = SaveTower()
         Dim p = list(0)
-        For n = 3 To 12
-            p.AddFloor(n & "F")
-            p.FloorList(p.FloorList.Count - 1).PathValue = p.FloorList(0).PathValue
-        Next
-        ' 13 floors of 柱, 梁 and a subtotal, and the total: 40 rows.
-        Assert.Equal(2, Pages(New ProjectPrint(p), ProjectPrint.PrintModeType.KutaiWaku, True))
+        AddFloors(p, 28)
+        ' 29 floors of 柱, 梁 and a subtotal, and the total: 88 rows.
+        Assert.Equal(3, Pages(New ProjectPrint(p), ProjectPrint.PrintModeType.KutaiWaku, True))
+        ' Subtotals and the total alone fill one page exactly, as do those of zones A and B.
         Assert.Equal(1, Pages(New ProjectPrint(p), ProjectPrint.PrintModeType.KutaiWaku, False))
+        Assert.Equal(3, Pages(New ProjectPrint(p), ProjectPrint.PrintModeType.KutaiKoku, False))
     End Sub
 
     <Fact>

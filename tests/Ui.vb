@@ -239,7 +239,7 @@ Public Module Ui
     ''' </summary>
     Public Function UseStandIns() As String
         Dim pfeData = Path.Combine(Root, "PfeData")
-        ProjectIO.SaveSetting(New ProjectSetting With {.PfeExePath = Pw11, .PfeDataDir = pfeData, .LandScape = False})
+        ProjectIO.SaveSetting(New ProjectSetting With {.PfeExePath = Pw11, .PfeDataDir = pfeData})
         Return pfeData
     End Function
 
